@@ -1,0 +1,8 @@
+Imports Microsoft.VisualBasic
+Imports System
+Imports System.Windows.Forms
+
+Partial Public Class Form1
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,168 @@
+Imports System.ComponentModel
+Imports System.IO
+Imports System.Xml
+
+
+Partial Public Class Form1
+    Inherits System.Windows.Forms.Form
+
+    'Required by the Windows Form Designer
+
+    Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles ctxtItemRestoreLevel0plugin.Click
+
+
+        ' Late-bound MSXML object. Async "False" makes Load block until the file is parsed, so the
+        ' node can be edited straight away.
+        Dim XDoc = CreateObject("Microsoft.XMLDOM")
+        XDoc.Async = "False"
+        Dim settingsFile As String = AppLocation + "\settings.xml"
+        Call XDoc.Load(settingsFile)
+        ' settings.xml must already hold this node. Otherwise item(0) yields Nothing and setting
+        ' its text throws.
+        XDoc.selectNodes("settings/RecentLevel0Plugin").item(0).text = ""
+        Call XDoc.Save(settingsFile)
+
+        tbLevel0.Text = ""
+
+        If cbCopyToLevel0.Checked Then
+            ' Len(text & "\") exceeds 1 only for a non-empty box. For example, "" gives "\" of
+            ' length 1, so it fails.
+            If System.IO.Directory.Exists(tbLevel0.Text) And Len(tbLevel0.Text & "\") > 1 Then
+                OutputFolderRoot = tbLevel0.Text
+
+            ElseIf Not System.IO.Directory.Exists(AEpath + "\Tools\OutputFolder\level0_Alpha") Then
+                ' Creates the default level0 folder so later conversion finds it.
+                OutputFolderRoot = AEpath + "\Tools\OutputFolder\level0_Alpha"
+                System.IO.Directory.CreateDirectory(OutputFolderRoot)
+            ElseIf System.IO.Directory.Exists(AEpath + "\Tools\OutputFolder\level0_Alpha") Then
+                OutputFolderRoot = AEpath + "\Tools\OutputFolder\level0_Alpha"
+            Else
+
+                OutputFolderRoot = tbStandardOutput.Text
+
+            End If
+        End If
+    End Sub
+
+    Private Sub ctxtItemRestoreLevelXplugin_Click(sender As Object, e As EventArgs) Handles ctxtItemRestoreLevelXplugin.Click
+
+
+        Dim XDoc = CreateObject("Microsoft.XMLDOM")
+        XDoc.Async = "False"
+        Dim settingsFile As String = AppLocation + "\settings.xml"
+        Call XDoc.Load(settingsFile)
+        ' Same rule as level 0: the RecentLevelXPlugin node must exist in settings.xml.
+        XDoc.selectNodes("settings/RecentLevelXPlugin").item(0).text = ""
+        Call XDoc.Save(settingsFile)
+
+        tbLevelX.Text = ""
+
+        If cbCopyToLevelX.Checked Then
+
+
+            If System.IO.Directory.Exists(tbLevelX.Text) And Len(tbLevelX.Text & "\") > 1 Then
+                OutputFolderRoot = tbLevelX.Text
+
+            ElseIf Not System.IO.Directory.Exists(AEpath + "\Tools\OutputFolder\level1_Alpha") Then
+                ' Level X uses the level1_Alpha folder as its default.
+                OutputFolderRoot = AEpath + "\Tools\OutputFolder\level1_Alpha"
+                System.IO.Directory.CreateDirectory(OutputFolderRoot)
+
+            ElseIf System.IO.Directory.Exists(AEpath + "\Tools\OutputFolder\level1_Alpha") Then
+                OutputFolderRoot = AEpath + "\Tools\OutputFolder\level1_Alpha"
+            Else
+
+                OutputFolderRoot = tbStandardOutput.Text
+
+            End If
+        End If
+    End Sub
+
+    Private Sub OpenDirectoryToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ctxtOpenStandardOutput.Click
+        If tbStandardOutput.Text <> "" Then
+            ' Opens OutputFolderRoot, though the guard only checks the text box.
+            Process.Start("explorer.exe", OutputFolderRoot)
+        End If
+    End Sub
+
+    Private Sub OpenDirectoryToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OpenDirectoryToolStripMenuItem.Click
+        If tbStandardOutput.Text <> "" Then
+        End If
+    End Sub
+
+
+    Private Sub ctxtTbStandardOutput_Opening(sender As Object, e As CancelEventArgs) Handles ctxtTbStandardOutput.Opening
+
+        ' Nothing in this handler re-enables these items once text appears.
+        If tbStandardOutput.Text = "" Then
+            RestoreDefaultFolderToolStripMenuItem.Enabled = False
+            ctxtOpenStandardOutput.Enabled = False
+        End If
+
+    End Sub
+
+    Private Sub Button9_Click(sender As Object, e As EventArgs) Handles Button9.Click
+        txmbCreator.Show()
+    End Sub
+
+    Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
+        xmlEditor.Show()
+    End Sub
+
+    Private Sub BuildAndRunOniToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BuildAndRunOniToolStripMenuItem.Click
+
+        Dim inputFolder = tbLevel0.Text
+        ' The .dat name comes from the last folder segment. For example, "C:\mods\level0_Final"
+        ' gives GameDataFolder\level0_Final.dat. A trailing backslash leaves GetFileName empty,
+        ' giving ".dat".
+        Dim outputFolder = AEpath + "\GameDataFolder\" + System.IO.Path.GetFileName(inputFolder) + ".dat"
+
+        ' An empty box falls back to the default folder and its matching .dat name.
+        If inputFolder = "" Then
+            inputFolder = AEpath + "\Tools\OutputFolder\level0_Alpha"
+            outputFolder = AEpath + "\GameDataFolder\level0_Alpha.dat"
+
+        End If
+
+        If System.IO.Directory.Exists(inputFolder) Then
+
+            Dim proc As Process
+            Try
+                ' Paths are quoted so spaces survive, giving: -import:nosep "in" "out".
+                proc = Process.Start(OSpath, "-import:nosep """ + inputFolder + """ """ + outputFolder + """")
+                ' Waits so the game starts only after the tool has finished writing the .dat.
+                proc.WaitForExit()
+                proc.Close()
+            Catch
+                MessageBox.Show("Could not start processError")
+            End Try
+
+            ' The game launch runs even when the tool failed to start.
+            Dim startInfo = New ProcessStartInfo
+            ' With shell execute, run_wind.bat is resolved against this working directory.
+            startInfo.WorkingDirectory = AEpath + "\"
+            startInfo.FileName = "run_wind.bat"
+            Process.Start(startInfo)
+
+        Else
+            MsgBox("AE\Tools\OutputFolder\level0_Alpha doesn't exist")
+        End If
+
+    End Sub
+
+    Private Sub TXMBToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TXMBToolStripMenuItem.Click
+        txmbCreator.Show()
+    End Sub
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+End Class
