@@ -411,7 +411,53 @@ Partial Public Class Form1
 #End Region
 
 #Region "Form"
-    Private Sub Form1_DragDrop(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles Me.DragDrop
+    ''' <summary>
+    ''' A dropped folder goes to AnalyzeFolder. Dropped files replace the list, one path a line,
+    ''' each at the same index in strPath, strName, strPreExt and strSufExt; several files may form
+    ''' a combination (AnalyzeCombo), otherwise the first file's conversions are offered.
+    ''' </summary>
+    Private Sub Form1_DragDrop(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles Me.DragDrop, tbFiles.DragDrop
+        Dim dragedFiles() As String = e.Data.GetData(DataFormats.FileDrop)
+
+        ComboBoxTypes.Items.Clear()
+        combo = ""
+
+        If Directory.Exists(dragedFiles(0)) Then
+            AnalyzeFolder(dragedFiles(0))
+            Exit Sub
+        End If
+
+        tbFiles.ResetText()
+        RealFilesCount = dragedFiles.Length
+        ReDim Preserve strPath(RealFilesCount - 1)
+        ReDim Preserve strName(RealFilesCount - 1)
+        ReDim Preserve strPreExt(RealFilesCount - 1)
+        ReDim Preserve strSufExt(RealFilesCount - 1)
+        For i As Integer = 0 To RealFilesCount - 1
+            ' Every line ends with a line break, so the last line of tbFiles is empty.
+            tbFiles.AppendText(dragedFiles(i) & vbNewLine)
+            strPath(i) = dragedFiles(i)
+            strName(i) = Path.GetFileName(dragedFiles(i))
+            strPreExt(i) = Path.GetFileNameWithoutExtension(dragedFiles(i))
+            strSufExt(i) = Path.GetExtension(dragedFiles(i))
+        Next
+
+        If RealFilesCount > 1 Then AnalyzeCombo()
+
+        ' The entries btnConvert_Click handles for the first file's extension, in its order.
+        If ComboBoxTypes.Items.Count = 0 Then
+            If strSufExt(0) = ".oni" Then
+                ComboBoxTypes.Items.AddRange({"XML", "TGA + XML", "TGA", "DDS", "PNG", "JPG", "TXT", "DAE", "OBJ"})
+            ElseIf strSufExt(0) = ".dat" Then
+                ComboBoxTypes.Items.AddRange({"XML", "ONI", "XML+DAE+TGA", "ONI+XML+DAE+TGA"})
+            ElseIf strSufExt(0) = ".xml" Or strSufExt(0) = ".txt" Then
+                ComboBoxTypes.Items.Add("ONI")
+            ElseIf LCase(strSufExt(0)) = ".tga" Or LCase(strSufExt(0)) = ".dds" Or LCase(strSufExt(0)) = ".png" Or LCase(strSufExt(0)) = ".jpg" Then
+                ComboBoxTypes.Items.Add("ONI")
+                gbTex.Enabled = True
+            End If
+        End If
+        If ComboBoxTypes.Items.Count > 0 Then ComboBoxTypes.SelectedIndex = 0
     End Sub
 
     ''' <summary>
@@ -611,7 +657,7 @@ Partial Public Class Form1
 
         End If
 
-        System.Diagnostics.Process.Start("explorer.exe", OutputFolderRoot)
+        System.Diagnostics.Process.Start("explorer.exe", Chr(34) & OutputFolderRoot & Chr(34))
     End Sub
 
     ''' <summary>

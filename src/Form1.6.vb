@@ -748,7 +748,7 @@ Partial Public Class Form1
         If strSufExt(0) = "" Then
             If tbLevel0.Text = "" And tbLevelX.Text = "" Then
                 If CheckBoxTestPlugin.Checked <> True Then
-                    System.Diagnostics.Process.Start("explorer.exe", tbFiles.Lines(0))
+                    System.Diagnostics.Process.Start("explorer.exe", Chr(34) & tbFiles.Lines(0) & Chr(34))
                 End If
 
                 If ComboBoxTypes.SelectedItem = "ONI" Then
@@ -766,7 +766,7 @@ Partial Public Class Form1
                 Dim selectedName As String = obj.Name
 
                 If CheckBoxTestPlugin.Checked <> True Then
-                    System.Diagnostics.Process.Start("explorer.exe", tbFiles.Lines(0))
+                    System.Diagnostics.Process.Start("explorer.exe", Chr(34) & tbFiles.Lines(0) & Chr(34))
                 End If
 
                 If ComboBoxTypes.SelectedItem = "ONI" Then
@@ -811,7 +811,7 @@ Partial Public Class Form1
 
                         ' The batch file runs from AEpath and is not waited on.
                         Dim wind As New ProcessStartInfo
-                        wind.WorkingDirectory = AEpath & "\"
+                        wind.WorkingDirectory = AEpath
                         wind.FileName = "run_wind.bat"
                         System.Diagnostics.Process.Start(wind)
 
@@ -1001,7 +1001,7 @@ Partial Public Class Form1
         If OniSplitErrorOccurred = True Then
             Try
                 Dim openProcess As Process
-                openProcess = System.Diagnostics.Process.Start("notepad.exe", AppLocation & "\ConversionLog.xml")
+                openProcess = System.Diagnostics.Process.Start("notepad.exe", Chr(34) & AppLocation & "\ConversionLog.xml" & Chr(34))
                 ' Close releases only the process handle; Notepad stays open.
                 openProcess.Close()
             Catch
@@ -1013,6 +1013,32 @@ Partial Public Class Form1
         ' The flag is reset so the next click starts without a stale error.
         OniSplitErrorOccurred = False
 
+    End Sub
+
+    ''' <summary>
+    ''' Called with 0 after an extraction, which packs nothing, and with 1 after a creation. When
+    ''' the output went to a level plugin folder and "DnD level dir. => plugin" is ticked, that
+    ''' folder is packed into GameDataFolder\&lt;folder name&gt;.dat, and with "Run Oni with plugin"
+    ''' the game is started, as BuildAndRunOniToolStripMenuItem_Click does.
+    ''' </summary>
+    Private Sub outputToPlugin(kind As Integer)
+        If kind = 0 Or Not (cbCopyToLevel0.Checked Or cbCopyToLevelX.Checked) Or Not CheckBoxCopyToPlugin.Checked Then Exit Sub
+
+        Try
+            ' Waits so the game starts only after the tool has finished writing the .dat.
+            Dim proc As Process = Process.Start(OSpath, "-import:nosep " & Chr(34) & OutputFolderRoot & Chr(34) & " " & Chr(34) & AEpath & "\GameDataFolder\" & Path.GetFileName(OutputFolderRoot) & ".dat" & Chr(34))
+            proc.WaitForExit()
+            proc.Close()
+        Catch
+            MessageBox.Show("Could not start processError")
+        End Try
+
+        If CheckBoxTestPlugin.Checked Then
+            Dim startInfo = New ProcessStartInfo
+            startInfo.WorkingDirectory = AEpath
+            startInfo.FileName = "run_wind.bat"
+            Process.Start(startInfo)
+        End If
     End Sub
 
 #End Region

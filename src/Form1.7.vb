@@ -118,6 +118,20 @@ Partial Public Class Form1
     Private Sub CheckBoxCleanUp_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxCleanUp.Click
         changeSettings(sender.Name, sender.Checked)
     End Sub
+    Private Sub OutputOptions_Click(sender As Object, e As EventArgs) Handles cbRecursiveXmlExport.Click, cbCopyToLevel0.Click, cbCopyToLevelX.Click, cbSmartOutput.Click
+        changeSettings(sender.Name, sender.Checked)
+    End Sub
+    ''' <summary>
+    ''' Also raised when Form1_Load restores the box from settings.xml. The value is appended to the
+    ''' XML extractions, so it carries its own leading space.
+    ''' </summary>
+    Private Sub cbRecursiveXmlExport_CheckedChanged(sender As Object, e As EventArgs) Handles cbRecursiveXmlExport.CheckedChanged
+        If cbRecursiveXmlExport.Checked Then
+            recursiveXmlExport = " -recursive"
+        Else
+            recursiveXmlExport = ""
+        End If
+    End Sub
     ''' <summary>
     ''' Every branch reads item(0), so each named node must already exist in settings.xml. Booleans
     ''' are written as "True" or "False". The file is saved once at the end, and an unknown origin
@@ -236,11 +250,33 @@ Partial Public Class Form1
 
     Private Sub SettingsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SettingsToolStripMenuItem.Click
         Try
-            Dim myProcess As System.Diagnostics.Process = System.Diagnostics.Process.Start("notepad.exe", AppLocation & "\settings.xml")
+            Dim myProcess As System.Diagnostics.Process = System.Diagnostics.Process.Start("notepad.exe", Chr(34) & AppLocation & "\settings.xml" & Chr(34))
             myProcess.Close()
         Catch
             MessageBox.Show("Could not start process find notepad or settings file.")
         End Try
+    End Sub
+    Private Sub ShowLogToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ShowLogToolStripMenuItem.Click
+        Try
+            Dim myProcess As System.Diagnostics.Process = System.Diagnostics.Process.Start("notepad.exe", Chr(34) & AppLocation & "\ConversionLog.xml" & Chr(34))
+            myProcess.Close()
+        Catch
+            MessageBox.Show("Could not start process find notepad or settings file.")
+        End Try
+    End Sub
+    ''' <summary>
+    ''' GetProcessText starts a new log at the next conversion.
+    ''' </summary>
+    Private Sub DeleteLogToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DeleteLogToolStripMenuItem.Click
+        File.Delete(AppLocation & "\ConversionLog.xml")
+    End Sub
+    Private Sub OpenAEGDFToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OpenAEGDFToolStripMenuItem.Click
+        Process.Start("explorer.exe", Chr(34) & gdf & Chr(34))
+    End Sub
+    Private Sub HelpToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles HelpToolStripMenuItem.Click
+        MsgBox("Drop files or a level folder onto the list at the top, pick the target under ""Convert to:"" and press Convert." & vbCrLf & vbCrLf &
+               "The results go to the standard output folder, or, with ""output to plugin folder"" ticked, to the level 0 or level X plugin folder; drop a folder onto a box to change it, right-click it for more." & vbCrLf & vbCrLf &
+               "Every OniSplit call is written to the log (Log > Show log), which opens by itself after an error.", 0, "Help")
     End Sub
     Private Sub Button5_Click(sender As Object, e As EventArgs)
 
@@ -252,8 +288,8 @@ Partial Public Class Form1
     End Sub
 
     Private Sub TemporaryDataFolderToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TemporaryDataFolderToolStripMenuItem.Click
-        ' Starting a folder path opens it in the shell.
-        Process.Start(temporaryData)
+        ' explorer.exe opens the folder.
+        Process.Start("explorer.exe", Chr(34) & temporaryData & Chr(34))
     End Sub
     Private Sub tbStandardOutput_TextChanged(sender As Object, e As EventArgs) Handles tbStandardOutput.TextChanged
 

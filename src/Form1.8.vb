@@ -81,12 +81,64 @@ Partial Public Class Form1
     Private Sub OpenDirectoryToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ctxtOpenStandardOutput.Click
         If tbStandardOutput.Text <> "" Then
             ' Opens OutputFolderRoot, though the guard only checks the text box.
-            Process.Start("explorer.exe", OutputFolderRoot)
+            Process.Start("explorer.exe", Chr(34) & OutputFolderRoot & Chr(34))
         End If
     End Sub
 
     Private Sub OpenDirectoryToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OpenDirectoryToolStripMenuItem.Click
-        If tbStandardOutput.Text <> "" Then
+        If tbLevel0.Text <> "" Then
+            Process.Start("explorer.exe", Chr(34) & tbLevel0.Text & Chr(34))
+        End If
+    End Sub
+
+    Private Sub OpenDirectory2ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OpenDirectory2ToolStripMenuItem.Click
+        If tbLevelX.Text <> "" Then
+            Process.Start("explorer.exe", Chr(34) & tbLevelX.Text & Chr(34))
+        End If
+    End Sub
+
+    Private Sub RestoreDefaultFolderToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RestoreDefaultFolderToolStripMenuItem.Click
+        OutputFolderRoot = AEpath & "\Tools\OutputFolder"
+        If Not System.IO.Directory.Exists(OutputFolderRoot) Then System.IO.Directory.CreateDirectory(OutputFolderRoot)
+        tbStandardOutput.Text = OutputFolderRoot
+        changeSettings("tbStandardOutput", True)
+    End Sub
+
+    Private Sub tbLevel0_DragEnter(sender As Object, e As DragEventArgs) Handles tbLevel0.DragEnter, tbLevelX.DragEnter
+        e.Effect = e.AllowedEffect
+    End Sub
+
+    ''' <summary>
+    ''' The first dropped folder becomes the box's text; changeSettings saves it and makes that
+    ''' level the output, clearing the other.
+    ''' </summary>
+    Private Sub tbLevel0_DragDrop(sender As Object, e As DragEventArgs) Handles tbLevel0.DragDrop, tbLevelX.DragDrop
+        Dim dragedFiles() As String = e.Data.GetData(DataFormats.FileDrop)
+        sender.Text = dragedFiles(0)
+        changeSettings(sender.Name, True)
+        cbCopyToLevel0.Checked = sender Is tbLevel0
+        cbCopyToLevelX.Checked = sender Is tbLevelX
+
+        If sender Is tbLevel0 Then
+            ctxtItemRestoreLevel0plugin.Enabled = True
+            OpenDirectoryToolStripMenuItem.Enabled = True
+        Else
+            ctxtItemRestoreLevelXplugin.Enabled = True
+            OpenDirectory2ToolStripMenuItem.Enabled = True
+        End If
+    End Sub
+
+    Private Sub ctxTbLevel0plugin_Opening(sender As Object, e As CancelEventArgs) Handles ctxTbLevel0plugin.Opening
+        If tbLevel0.Text = "" Then
+            ctxtItemRestoreLevel0plugin.Enabled = False
+            OpenDirectoryToolStripMenuItem.Enabled = False
+        End If
+    End Sub
+
+    Private Sub ctxTbLevelXplugin_Opening(sender As Object, e As CancelEventArgs) Handles ctxTbLevelXplugin.Opening
+        If tbLevelX.Text = "" Then
+            ctxtItemRestoreLevelXplugin.Enabled = False
+            OpenDirectory2ToolStripMenuItem.Enabled = False
         End If
     End Sub
 
@@ -107,6 +159,10 @@ Partial Public Class Form1
 
     Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
         xmlEditor.Show()
+    End Sub
+
+    Private Sub btBslScriptEditor_Click(sender As Object, e As EventArgs) Handles btBslScriptEditor.Click
+        BslScriptEditor.Show()
     End Sub
 
     Private Sub BuildAndRunOniToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BuildAndRunOniToolStripMenuItem.Click
@@ -140,7 +196,7 @@ Partial Public Class Form1
             ' The game launch runs even when the tool failed to start.
             Dim startInfo = New ProcessStartInfo
             ' With shell execute, run_wind.bat is resolved against this working directory.
-            startInfo.WorkingDirectory = AEpath + "\"
+            startInfo.WorkingDirectory = AEpath
             startInfo.FileName = "run_wind.bat"
             Process.Start(startInfo)
 

@@ -219,8 +219,9 @@ Public Class txmbCreator
             outEx = ".jpg"
         End If
         ' Rebuilding the folder from its directory and its name points back at tgt itself, so the
-        ' tiles land inside it, e.g. "C:\out\data" gives "C:\out\data\TXMPintro1_0.jpg".
-        Dim imgTgt As String = System.IO.Path.GetDirectoryName(tgt) & "\" & System.IO.Path.GetFileNameWithoutExtension(tgt) & "\" & outputFN & "_" & imgPart & outEx
+        ' tiles land inside it, e.g. "C:\out\data" gives "C:\out\data\TXMPintro1_0.jpg". Path.Combine
+        ' joins with the system's separator, which Bitmap.Save needs under Mono.
+        Dim imgTgt As String = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(tgt), System.IO.Path.GetFileNameWithoutExtension(tgt), outputFN & "_" & imgPart & outEx)
 
         ' The counter goes up only after the name is built, so tiles are numbered from 0. The XML
         ' links loop over 0 to imgPart - 1 and must use the same numbering.
@@ -290,9 +291,9 @@ Public Class txmbCreator
         tbInput.ResetText()
         Dim s() As String = e.Data.GetData(DataFormats.FileDrop)
 
-        ' Only the first dropped item is used, and only when its attributes are exactly Archive. A
-        ' file that also has another flag set is ignored.
-        If System.IO.File.GetAttributes(s(0)) = System.IO.FileAttributes.Archive Then
+        ' Only the first dropped item is used, and only when its attributes are exactly Archive or
+        ' Normal (a plain file, as under Mono). A file that also has another flag set is ignored.
+        If System.IO.File.GetAttributes(s(0)) = System.IO.FileAttributes.Archive Or System.IO.File.GetAttributes(s(0)) = System.IO.FileAttributes.Normal Then
             tbInput.Text = s(0)
             If ComboBox1.Items.Count > 0 Then
                 ComboBox1.SelectedIndex = 3
