@@ -202,9 +202,9 @@ Partial Public Class Form1
                 Else
                     state = False
                 End If
-                ' The second column stores the original line index, so the input order stays
-                ' visible after sorting.
-                textureMaker.dgvTex.Rows.Add(tbFiles.Lines(i), i)
+                ' The grid has a single column, the path; a second value (the line index) is
+                ' dropped by .NET and refused by Mono, so only the path is added.
+                textureMaker.dgvTex.Rows.Add(tbFiles.Lines(i))
             Next
 
             If state = True Then

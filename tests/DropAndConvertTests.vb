@@ -1,0 +1,151 @@
+Imports System.Xml.Linq
+Imports WindowsApplication11
+
+''' <summary>
+''' Files or a folder dropped onto the file list, then Convert through the OniSplit stand-in.
+''' </summary>
+Public Class DropAndConvertTests
+    Inherits ProgramTest
+
+    Private Function Entries(main As Form1) As String()
+        Return main.ComboBoxTypes.Items.Cast(Of String).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub OniFileOffersItsConversionsAndExtractsXml()
+        Dim oni As String = Input("TRAMKONCOMidle.oni")
+        WriteSettings()
+        Run(Sub()
+                Dim main = Start()
+                Drop(main.tbFiles, oni)
+                Assert.Equal(oni & vbCrLf, main.tbFiles.Text)
+                Assert.Equal({"XML", "TGA + XML", "TGA", "DDS", "PNG", "JPG", "TXT", "DAE", "OBJ"}, Entries(main))
+                Assert.Equal("XML", main.ComboBoxTypes.SelectedItem)
+                main.btnConvert.PerformClick()
+            End Sub)
+        Assert.True(File.Exists(Path.Combine(AE, "Tools", "OutputFolder", "TRAMKONCOMidle.xml")))
+    End Sub
+
+    <Fact>
+    Public Sub EachKindOfSingleFileOffersWhatConvertHandles()
+        WriteSettings()
+        Run(Sub()
+                Dim main = Start()
+                Drop(main.tbFiles, Input("level1.dat"))
+                Assert.Equal({"XML", "ONI", "XML+DAE+TGA", "ONI+XML+DAE+TGA"}, Entries(main))
+                Drop(main.tbFiles, Input("subtitles.txt"))
+                Assert.Equal({"ONI"}, Entries(main))
+                Assert.False(main.gbTex.Enabled)
+                Drop(main.tbFiles, Input("wall.PNG"))
+                Assert.Equal({"ONI"}, Entries(main))
+                Assert.True(main.gbTex.Enabled)
+                ' A file of another kind offers nothing; after Reset, Convert has nothing to convert.
+                Drop(main.tbFiles, Input("notes.doc"))
+                Assert.Empty(Entries(main))
+                main.btnReset.PerformClick()
+                main.btnConvert.PerformClick()
+            End Sub)
+        Assert.Contains(Messages, Function(m) m.Contains("There's nothing to convert."))
+    End Sub
+
+    <Fact>
+    Public Sub TwoTgasMakeAnAnimatedTextureInTheOrderChosen()
+        Dim first As String = Input("fire_01.tga", "one")
+        Dim second As String = Input("fire_02.tga", "two")
+        WriteSettings()
+        Run(Sub()
+                Dim main = Start()
+                Drop(main.tbFiles, first, second)
+                Assert.Equal({"ONI"}, Entries(main))
+                Dim maker = Forms.textureMaker
+                Assert.True(maker.Visible)
+                Assert.Equal("fire", maker.tbTexFileName.Text)
+                ' The second frame is moved to the top.
+                maker.dgvTex.Rows(1).Selected = True
+                maker.btTexUp.PerformClick()
+                maker.btTexReady.PerformClick()
+                main.btnConvert.PerformClick()
+            End Sub)
+        Dim images = XDocument.Load(Path.Combine(AppLocation, "TemporaryData", "TXMPfire.xml")).Descendants("Image").Select(Function(i) i.Value)
+        Assert.Equal({second, first}, images)
+        Assert.True(File.Exists(Path.Combine(AE, "Tools", "OutputFolder", "TXMPfire.oni")))
+    End Sub
+
+    <Fact>
+    Public Sub TramWithOnccExportsADaeWithTheCharacterTextures()
+        Dim tram As String = Input("TRAMKONCOMidle.oni")
+        Dim body As String = Input("ONCCkonoko.oni")
+        WriteSettings()
+        Run(Sub()
+                Dim main = Start()
+                Drop(main.tbFiles, tram, body)
+                Assert.Equal({"DAE"}, Entries(main))
+                main.btnConvert.PerformClick()
+            End Sub)
+        Dim dae = XDocument.Load(Path.Combine(AE, "Tools", "OutputFolder", "TRAMKONCOMidle.dae")).Root
+        Assert.Equal({"asset", "library_images", "library_effects", "library_materials", "library_animations", "library_visual_scenes", "scene"}, dae.Elements().Select(Function(e) e.Name.LocalName))
+        Assert.True(File.Exists(Path.Combine(AE, "Tools", "OutputFolder", "images", "konoko.tga")))
+        Assert.Empty(Directory.GetFileSystemEntries(Path.Combine(AppLocation, "TemporaryData")))
+    End Sub
+
+    <Fact>
+    Public Sub SeveralTramsWithOnccAreMergedInTheOrderChosen()
+        Dim run1 As String = Input("TRAMKONCOMrun1.oni")
+        Dim run2 As String = Input("TRAMKONCOMrun2.oni")
+        Dim body As String = Input("ONCCkonoko.oni")
+        WriteSettings("RepairCharacterTextures", "0")
+        Run(Sub()
+                Dim main = Start()
+                Drop(main.tbFiles, run1, run2, body)
+                Assert.Equal({"DAE"}, Entries(main))
+                Dim merge = Forms.onccAnimMerge
+                Assert.Equal({run1, run2}, merge.dgvTex.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)))
+                merge.dgvTex.Rows(0).Selected = True
+                merge.btTexDown.PerformClick()
+                merge.btTexReady.PerformClick()
+                main.btnConvert.PerformClick()
+            End Sub)
+        Dim entry = XDocument.Load(LogFile).Root.Elements("Entry").Single()
+        Assert.EndsWith("""" & run2 & """ """ & run1 & """ -anim-merge -anim-body:""" & body & """", entry.Element("Arguments").Value)
+        Assert.True(File.Exists(Path.Combine(AE, "Tools", "OutputFolder", "TRAMKONCOMrun2.dae")))
+    End Sub
+
+    <Fact>
+    Public Sub ObjWithAnMtlBecomesAModelWithItsTexture()
+        Dim obj As String = Input("box.obj", "v 0 0 0")
+        Dim mtl As String = Input("box.mtl", "newmtl box" & vbLf & "map_Kd ./tex/wall.tga" & vbLf)
+        Input(Path.Combine("tex", "wall.tga"))
+        WriteSettings()
+        Run(Sub()
+                Dim main = Start()
+                Drop(main.tbFiles, obj, mtl)
+                Assert.Equal({"ONI"}, Entries(main))
+                main.btnConvert.PerformClick()
+            End Sub)
+        Dim arguments = XDocument.Load(LogFile).Root.Elements("Entry").Select(Function(e) e.Element("Arguments").Value)
+        Assert.Contains(arguments, Function(a) a.Contains("-create:m3gm") And a.Contains(" -tex:wall "))
+        Assert.True(File.Exists(Path.Combine(AE, "Tools", "OutputFolder", "M3GMbox.oni")))
+        Assert.True(File.Exists(Path.Combine(AE, "Tools", "OutputFolder", "TXMPwall.oni")))
+    End Sub
+
+    <Fact>
+    Public Sub Level0FolderIsRecordedConvertedPackedAndRun()
+        Dim level As String = Path.Combine(Root, "mods", "level0_Test")
+        Directory.CreateDirectory(level)
+        File.WriteAllText(Path.Combine(level, "BINACJBOCharacter.xml"), "<Oni />")
+        WriteSettings()
+        Run(Sub()
+                Dim main = Start()
+                Drop(main.tbFiles, level)
+                Assert.Equal(level, main.tbLevel0.Text)
+                Assert.Equal({"XML", "ONI"}, Entries(main))
+                Assert.Equal("ONI", main.ComboBoxTypes.SelectedItem)
+                main.btnConvert.PerformClick()
+            End Sub)
+        Assert.Equal(level, Setting("RecentLevel0Plugin"))
+        Assert.True(File.Exists(Path.Combine(level, "BINACJBOCharacter.oni")))
+        Assert.True(File.Exists(Path.Combine(AE, "GameDataFolder", "level0_Test", "BINACJBOCharacter.oni")))
+        Assert.True(File.Exists(Path.Combine(AE, "GameDataFolder", "level0_Test.dat")))
+        Assert.Contains("run_wind.bat|" & AE & "|", Calls()(0))
+    End Sub
+End Class

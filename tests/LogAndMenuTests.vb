@@ -1,0 +1,94 @@
+Imports System.Xml.Linq
+
+''' <summary>
+''' ConversionLog.xml and the menus and Tools buttons of the main window.
+''' </summary>
+Public Class LogAndMenuTests
+    Inherits ProgramTest
+
+    Private Function Entries() As XElement()
+        Return XDocument.Load(LogFile).Root.Elements("Entry").ToArray()
+    End Function
+
+    <Fact>
+    Public Sub FailedConversionIsLoggedWithItsErrorAndTheLogOpened()
+        Dim gone As String = Input("TRAMgone.oni")
+        Dim oni As String = Input("TRAMKONCOMidle.oni")
+        WriteSettings()
+        Run(Sub()
+                Dim main = Start()
+                Drop(main.tbFiles, gone)
+                File.Delete(gone)
+                main.btnConvert.PerformClick()
+                Drop(main.tbFiles, oni)
+                main.btnConvert.PerformClick()
+            End Sub)
+        ' The newest entry is at the top.
+        Assert.Equal(2, Entries().Length)
+        Assert.Contains(oni, Entries()(0).Element("Arguments").Value)
+        Assert.Contains("Input file not found", Entries()(1).Element("StandardError").Value)
+        Assert.EndsWith("|" & AppLocation & "\ConversionLog.xml", Calls().Single())
+    End Sub
+
+    <Fact>
+    Public Sub DeletedOrBrokenLogIsStartedAfreshByTheNextConversion()
+        Dim oni As String = Input("TRAMKONCOMidle.oni")
+        WriteSettings()
+        Run(Sub()
+                Dim main = Start()
+                Drop(main.tbFiles, oni)
+                main.btnConvert.PerformClick()
+                Assert.True(File.Exists(LogFile))
+                main.DeleteLogToolStripMenuItem.PerformClick()
+                Assert.False(File.Exists(LogFile))
+                Drop(main.tbFiles, oni)
+                main.btnConvert.PerformClick()
+                Assert.Single(Entries())
+                File.WriteAllText(LogFile, "not a log")
+                Drop(main.tbFiles, oni)
+                main.btnConvert.PerformClick()
+            End Sub)
+        Assert.Single(Entries())
+    End Sub
+
+    <Fact>
+    Public Sub MenusOpenTheGameDataTheSettingsTheLogAndTheTemporaryFolder()
+        WriteSettings()
+        Run(Sub()
+                Dim main = Start()
+                main.OpenAEGDFToolStripMenuItem.PerformClick()
+                main.SettingsToolStripMenuItem.PerformClick()
+                main.ShowLogToolStripMenuItem.PerformClick()
+                main.TemporaryDataFolderToolStripMenuItem.PerformClick()
+                main.HelpToolStripMenuItem.PerformClick()
+                main.ToolStripMenuItem1.PerformClick()
+            End Sub)
+        Dim opened = Calls(4).Select(Function(c) c.Split("|"c)(0) & " " & c.Split("|"c)(2))
+        Assert.Equal({"explorer.exe " & AE & "\GameDataFolder", "explorer.exe " & AppLocation & "\TemporaryData",
+                      "notepad.exe " & AppLocation & "\ConversionLog.xml", "notepad.exe " & AppLocation & "\settings.xml"}, opened.OrderBy(Function(c) c))
+        Assert.Contains(Messages, Function(m) m.Contains("""Convert to:"""))
+        Assert.Contains(Messages, Function(m) m.Contains("Thanks goes to:"))
+    End Sub
+
+    <Fact>
+    Public Sub ToolsButtonsOpenTheXmlEditorAndTheBslEditorWhichCommentsOutLines()
+        WriteSettings()
+        Run(Sub()
+                Dim main = Start()
+                Click(main.Button7)
+                Assert.True(Forms.xmlEditor.Visible)
+                Assert.Equal("XML editor", Forms.xmlEditor.Text)
+
+                Click(main.btBslScriptEditor)
+                Dim editor = Forms.BslScriptEditor
+                Assert.True(editor.Visible)
+                editor.RichTextBox1.Text = "var int a = 0;" & vbLf & "a = 1;"
+                editor.RichTextBox1.SelectAll()
+                editor.CommentOutToolStripMenuItem.PerformClick()
+                Assert.Equal("#var int a = 0;" & vbLf & "#a = 1;", editor.RichTextBox1.Text)
+                editor.RichTextBox1.SelectAll()
+                editor.CToolStripMenuItem.PerformClick()
+                Assert.Equal("var int a = 0;" & vbLf & "a = 1;", editor.RichTextBox1.Text)
+            End Sub)
+    End Sub
+End Class
