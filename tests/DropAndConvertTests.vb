@@ -105,8 +105,7 @@ Public Class DropAndConvertTests
                 merge.btTexReady.PerformClick()
                 main.btnConvert.PerformClick()
             End Sub)
-        Dim entry = XDocument.Load(LogFile).Root.Elements("Entry").Single()
-        Assert.EndsWith("""" & run2 & """ """ & run1 & """ -anim-merge -anim-body:""" & body & """", entry.Element("Arguments").Value)
+        Assert.EndsWith("""" & run2 & """ """ & run1 & """ -anim-merge -anim-body:""" & body & """", LogArguments().Single())
         Assert.True(File.Exists(Path.Combine(AE, "Tools", "OutputFolder", "TRAMKONCOMrun2.dae")))
     End Sub
 
@@ -122,8 +121,7 @@ Public Class DropAndConvertTests
                 Assert.Equal({"ONI"}, Entries(main))
                 main.btnConvert.PerformClick()
             End Sub)
-        Dim arguments = XDocument.Load(LogFile).Root.Elements("Entry").Select(Function(e) e.Element("Arguments").Value)
-        Assert.Contains(arguments, Function(a) a.Contains("-create:m3gm") And a.Contains(" -tex:wall "))
+        Assert.Contains(LogArguments(), Function(a) a.Contains("-create:m3gm") And a.Contains(" -tex:wall "))
         Assert.True(File.Exists(Path.Combine(AE, "Tools", "OutputFolder", "M3GMbox.oni")))
         Assert.True(File.Exists(Path.Combine(AE, "Tools", "OutputFolder", "TXMPwall.oni")))
     End Sub

@@ -1,14 +1,9 @@
-Imports System.Xml.Linq
 
 ''' <summary>
 ''' ConversionLog.xml and the menus and Tools buttons of the main window.
 ''' </summary>
 Public Class LogAndMenuTests
     Inherits ProgramTest
-
-    Private Function Entries() As XElement()
-        Return XDocument.Load(LogFile).Root.Elements("Entry").ToArray()
-    End Function
 
     <Fact>
     Public Sub FailedConversionIsLoggedWithItsErrorAndTheLogOpened()
@@ -24,9 +19,9 @@ Public Class LogAndMenuTests
                 main.btnConvert.PerformClick()
             End Sub)
         ' The newest entry is at the top.
-        Assert.Equal(2, Entries().Length)
-        Assert.Contains(oni, Entries()(0).Element("Arguments").Value)
-        Assert.Contains("Input file not found", Entries()(1).Element("StandardError").Value)
+        Assert.Equal(2, LogEntries().Length)
+        Assert.Contains(oni, LogEntries()(0).Element("Arguments").Value)
+        Assert.Contains("Input file not found", LogEntries()(1).Element("StandardError").Value)
         Assert.EndsWith("|" & AppLocation & "\ConversionLog.xml", Calls().Single())
     End Sub
 
@@ -43,12 +38,12 @@ Public Class LogAndMenuTests
                 Assert.False(File.Exists(LogFile))
                 Drop(main.tbFiles, oni)
                 main.btnConvert.PerformClick()
-                Assert.Single(Entries())
+                Assert.Single(LogEntries())
                 File.WriteAllText(LogFile, "not a log")
                 Drop(main.tbFiles, oni)
                 main.btnConvert.PerformClick()
             End Sub)
-        Assert.Single(Entries())
+        Assert.Single(LogEntries())
     End Sub
 
     <Fact>

@@ -1,5 +1,4 @@
 Imports System.ComponentModel
-Imports System.Xml.Linq
 Imports WindowsApplication11
 
 ''' <summary>
@@ -8,10 +7,6 @@ Imports WindowsApplication11
 ''' </summary>
 Public Class OutputTests
     Inherits ProgramTest
-
-    Private Function Arguments() As String()
-        Return XDocument.Load(LogFile).Root.Elements("Entry").Select(Function(e) e.Element("Arguments").Value).ToArray()
-    End Function
 
     <Fact>
     Public Sub CreationIntoALevelFolderIsPackedAndRunButAnExtractionIsNot()
@@ -48,8 +43,8 @@ Public Class OutputTests
                 Drop(main.tbFiles, oni)
                 main.btnConvert.PerformClick()
             End Sub)
-        Assert.DoesNotContain("-recursive", Arguments()(0))
-        Assert.Contains(""" -recursive """, Arguments()(1))
+        Assert.DoesNotContain("-recursive", LogArguments()(0))
+        Assert.Contains(""" -recursive """, LogArguments()(1))
     End Sub
 
     <Fact>

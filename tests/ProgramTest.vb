@@ -77,6 +77,17 @@ Public MustInherit Class ProgramTest
         settings.Save(SettingsFile)
     End Sub
 
+    ''' <summary>
+    ''' The entries of ConversionLog.xml, newest first.
+    ''' </summary>
+    Protected Function LogEntries() As XElement()
+        Return XDocument.Load(LogFile).Root.Elements("Entry").ToArray()
+    End Function
+
+    Protected Function LogArguments() As String()
+        Return LogEntries().Select(Function(e) e.Element("Arguments").Value).ToArray()
+    End Function
+
     Protected Function Setting(name As String) As String
         Return XDocument.Load(SettingsFile).Root.Element(name).Value
     End Function

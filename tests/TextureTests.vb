@@ -30,8 +30,7 @@ Public Class TextureTests
                 Assert.True(main.radioTexARGB32.Checked)
                 main.btnConvert.PerformClick()
             End Sub)
-        Dim arguments = XDocument.Load(LogFile).Root.Elements("Entry").Select(Function(e) e.Element("Arguments").Value)
-        Assert.Contains(arguments, Function(a) a.StartsWith("-create:txmp") And a.Contains("-gemipmaps -format:rgba -envmap:shine -large") And a.EndsWith("""" & wall & """"))
+        Assert.Contains(LogArguments(), Function(a) a.StartsWith("-create:txmp") And a.Contains("-gemipmaps -format:rgba -envmap:shine -large") And a.EndsWith("""" & wall & """"))
         Assert.True(File.Exists(Path.Combine(AE, "Tools", "OutputFolder", "TXMPwall.oni")))
         Assert.True(File.Exists(Path.Combine(AE, "Tools", "OutputFolder", "TXMPshine.oni")))
     End Sub
