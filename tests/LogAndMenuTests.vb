@@ -1,4 +1,4 @@
-
+﻿
 ''' <summary>
 ''' ConversionLog.xml and the menus and Tools buttons of the main window.
 ''' </summary>
@@ -59,8 +59,9 @@ Public Class LogAndMenuTests
                 main.ToolStripMenuItem1.PerformClick()
             End Sub)
         Dim opened = Calls(4).Select(Function(c) c.Split("|"c)(0) & " " & c.Split("|"c)(2))
-        Assert.Equal({"explorer.exe " & AE & "\GameDataFolder", "explorer.exe " & AppLocation & "\TemporaryData",
-                      "notepad.exe " & AppLocation & "\ConversionLog.xml", "notepad.exe " & AppLocation & "\settings.xml"}, opened.OrderBy(Function(c) c))
+        Dim expected = {"explorer.exe " & AE & "\GameDataFolder", "explorer.exe " & AppLocation & "\TemporaryData",
+                        "notepad.exe " & AppLocation & "\ConversionLog.xml", "notepad.exe " & AppLocation & "\settings.xml"}
+        Assert.Equal(expected.OrderBy(Function(c) c), opened.OrderBy(Function(c) c))
         Assert.Contains(Messages, Function(m) m.Contains("""Convert to:"""))
         Assert.Contains(Messages, Function(m) m.Contains("Thanks goes to:"))
     End Sub
