@@ -447,7 +447,7 @@ Partial Public Class Form1
         ' The entries btnConvert_Click handles for the first file's extension, in its order.
         If ComboBoxTypes.Items.Count = 0 Then
             If strSufExt(0) = ".oni" Then
-                ComboBoxTypes.Items.AddRange({"XML", "TGA + XML", "TGA", "DDS", "PNG", "JPG", "TXT", "DAE", "OBJ"})
+                ComboBoxTypes.Items.AddRange({"XML", "TGA + XML", "TGA", "DDS", "PNG", "JPG", "WAV_for_PC", "AIF_for_MAC", "TXT", "DAE", "OBJ"})
             ElseIf strSufExt(0) = ".dat" Then
                 ComboBoxTypes.Items.AddRange({"XML", "ONI", "XML+DAE+TGA", "ONI+XML+DAE+TGA"})
             ElseIf strSufExt(0) = ".xml" Or strSufExt(0) = ".txt" Then

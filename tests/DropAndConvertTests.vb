@@ -13,17 +13,25 @@ Public Class DropAndConvertTests
 
     <Fact>
     Public Sub OniFileOffersItsConversionsAndExtractsXml()
-        Dim oni As String = Input("TRAMKONCOMidle.oni")
+        Dim oni As String = Input("TXMPfloor.oni")
+        Dim sound As String = Input("SNDDshot.oni")
         WriteSettings()
         Run(Sub()
                 Dim main = Start()
                 Drop(main.tbFiles, oni)
                 Assert.Equal(oni & vbCrLf, main.tbFiles.Text)
-                Assert.Equal({"XML", "TGA + XML", "TGA", "DDS", "PNG", "JPG", "TXT", "DAE", "OBJ"}, Entries(main))
+                Assert.Equal({"XML", "TGA + XML", "TGA", "DDS", "PNG", "JPG", "WAV_for_PC", "AIF_for_MAC", "TXT", "DAE", "OBJ"}, Entries(main))
                 Assert.Equal("XML", main.ComboBoxTypes.SelectedItem)
+                main.ComboBoxTypes.SelectedItem = "TGA + XML"
+                main.btnConvert.PerformClick()
+                Drop(main.tbFiles, sound)
+                main.ComboBoxTypes.SelectedItem = "WAV_for_PC"
                 main.btnConvert.PerformClick()
             End Sub)
-        Assert.True(File.Exists(Path.Combine(AE, "Tools", "OutputFolder", "TRAMKONCOMidle.xml")))
+        Dim output As String = Path.Combine(AE, "Tools", "OutputFolder")
+        Assert.True(File.Exists(Path.Combine(output, "TXMPfloor.xml")))
+        Assert.True(File.Exists(Path.Combine(output, "TXMPfloor.tga")))
+        Assert.True(File.Exists(Path.Combine(output, "SNDDshot.wav")))
     End Sub
 
     <Fact>
