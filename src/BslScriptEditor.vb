@@ -35,7 +35,7 @@ Public Class BslScriptEditor
         For x = 0 To 0
             Dim Pos As Integer = RichTextBox1.SelectionStart
             Dim Line As Integer = RichTextBox1.GetLineFromCharIndex(Pos)
-            Dim FirstCharAtLine = RichTextBox1.GetFirstCharIndexFromLine(x)
+            Dim FirstCharAtLine = RichTextBox1.GetFirstCharIndexFromLine(Line)
             Dim PosAtLine = Pos - FirstCharAtLine
             ToolStripStatusLabel2.Text = PosAtLine
 
@@ -56,11 +56,11 @@ Public Class BslScriptEditor
     Private Sub BoolToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BoolToolStripMenuItem.Click
         ' Snippets are inserted by pasting through the clipboard, which replaces any selection and
         ' leaves the caret after the snippet. Only the clipboard's text is saved and put back
-        ' afterwards.
+        ' afterwards; a clipboard without text is left empty.
         Dim safepaste As String = My.Computer.Clipboard.GetText
         My.Computer.Clipboard.SetText("var bool vname = truefalse;" & vbCrLf & vbCrLf)
         Me.RichTextBox1.Paste()
-        My.Computer.Clipboard.SetText(safepaste)
+        If safepaste = "" Then My.Computer.Clipboard.Clear() Else My.Computer.Clipboard.SetText(safepaste)
         RichTextBox1.Focus()
     End Sub
 
@@ -68,7 +68,7 @@ Public Class BslScriptEditor
         Dim safepaste As String = My.Computer.Clipboard.GetText
         My.Computer.Clipboard.SetText("var int name = 0;" & vbCrLf & vbCrLf)
         Me.RichTextBox1.Paste()
-        My.Computer.Clipboard.SetText(safepaste)
+        If safepaste = "" Then My.Computer.Clipboard.Clear() Else My.Computer.Clipboard.SetText(safepaste)
         RichTextBox1.Focus()
     End Sub
 
@@ -76,7 +76,7 @@ Public Class BslScriptEditor
         Dim safepaste As String = My.Computer.Clipboard.GetText
         My.Computer.Clipboard.SetText("var string name = """";" & vbCrLf & vbCrLf)
         Me.RichTextBox1.Paste()
-        My.Computer.Clipboard.SetText(safepaste)
+        If safepaste = "" Then My.Computer.Clipboard.Clear() Else My.Computer.Clipboard.SetText(safepaste)
         RichTextBox1.Focus()
     End Sub
 
@@ -84,7 +84,7 @@ Public Class BslScriptEditor
         Dim safepaste As String = My.Computer.Clipboard.GetText
         My.Computer.Clipboard.SetText("var float name = 0.0;" & vbCrLf & vbCrLf)
         Me.RichTextBox1.Paste()
-        My.Computer.Clipboard.SetText(safepaste)
+        If safepaste = "" Then My.Computer.Clipboard.Clear() Else My.Computer.Clipboard.SetText(safepaste)
         RichTextBox1.Focus()
     End Sub
 
@@ -97,7 +97,7 @@ Public Class BslScriptEditor
         Dim safepaste As String = My.Computer.Clipboard.GetText
         My.Computer.Clipboard.SetText("func void name ()" & vbCrLf & "{" & vbCrLf & vbTab & vbCrLf & "}" & vbCrLf & vbCrLf)
         Me.RichTextBox1.Paste()
-        My.Computer.Clipboard.SetText(safepaste)
+        If safepaste = "" Then My.Computer.Clipboard.Clear() Else My.Computer.Clipboard.SetText(safepaste)
         RichTextBox1.Focus()
         ' The rich text box counts each line break as one character, so three steps back from the
         ' end pass the two trailing breaks and stop before the closing brace.
@@ -160,7 +160,7 @@ Public Class BslScriptEditor
                 rtb2.Location = New Point(6, 7)
 
                 tcBslDocuments.TabPages(tcBslDocuments.TabCount - 1).Controls.Add(rtb2)
-                AddHandler rtb2.TextChanged, AddressOf onCheckedChanged
+                AddHandler rtb2.TextChanged, AddressOf RichTextBox1_TextChanged
                 AddHandler rtb2.KeyDown, AddressOf trackinput
 
                 Dim plusTab As New TabPage
@@ -172,8 +172,13 @@ Public Class BslScriptEditor
         End If
     End Sub
 
+    ''' <summary>
+    ''' Shows the caret's column and line in the status bar, as RichTextBox1_KeyDown does for the
+    ''' first document.
+    ''' </summary>
     Private Sub trackinput(sender As Object, e As KeyEventArgs)
-        MsgBox(Chr(e.KeyCode))
+        ToolStripStatusLabel2.Text = sender.SelectionStart - sender.GetFirstCharIndexFromLine(sender.GetLineFromCharIndex(sender.SelectionStart))
+        ToolStripStatusLabel4.Text = sender.GetLineFromCharIndex(sender.SelectionStart)
     End Sub
 
     Private Sub onCheckedChanged(sender As Object, e As EventArgs)
@@ -197,8 +202,9 @@ Public Class BslScriptEditor
         ofd.Title = "Select a Bungie Script Language File"
         If ofd.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
-            ' The selected tab must hold a control named RichTextBox1, and the marker tab holds
-            ' none.
+            ' The selected tab must hold a control named RichTextBox1. The marker tab holds none, so
+            ' it is first made a document tab, as a left click on it does.
+            If tcBslDocuments.SelectedTab.Text = "   +" Then tcBslDocuments_Click(tcBslDocuments, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
             Dim rtb2 As RichTextBox = tcBslDocuments.TabPages(tcBslDocuments.SelectedIndex).Controls("RichTextBox1")
 
             rtb2.LoadFile(ofd.FileName, RichTextBoxStreamType.PlainText)

@@ -19,9 +19,9 @@ Partial Public Class Form1
             ' gives "1.2".
             Dim ownVersion As String = Replace(Me.Text, "Simple OniSplit GUI v", "")
             Dim versions() As String = {ownVersion, ApplicationVersion}
-            ' Versions are compared as strings, so the one that sorts last counts as newer: with
-            ' "1.2" and "1.3", "1.3" ends up at index 1.
-            Array.Sort(versions)
+            ' Versions are compared as version numbers, so the one that sorts last counts as newer:
+            ' with "1.9" and "1.10", "1.10" ends up at index 1.
+            Array.Sort(versions, Function(a, b) New Version(a).CompareTo(New Version(b)))
             If versions(1) = ApplicationVersion And Not ownVersion = ApplicationVersion Then Me.Text += " (Update available: v" & ApplicationVersion & ")" Else
         Catch ex As Exception
         End Try

@@ -34,15 +34,15 @@ Partial Public Class Form1
                 Dim settings As String = AppLocation & "\settings.xml"
                 Dim fs = VB.CreateObject("Scripting.FileSystemObject")
 
-                ' Mode 2 opens for writing and truncates any existing file, and True creates the
-                ' file if it is missing.
-                Dim OutputFile = fs.OpenTextFile(settings, 2, True)
+                ' Mode 2 opens for writing and truncates any existing file, True creates the file if
+                ' it is missing, and -1 writes Unicode, as the declaration says.
+                Dim OutputFile = fs.OpenTextFile(settings, 2, True, -1)
 
                 'Creates XML Object
-                OutputFile.WriteLine("<?xml version=""1.0"" encoding=""utf-8""?>")
+                OutputFile.WriteLine("<?xml version=""1.0"" encoding=""utf-16""?>")
                 OutputFile.WriteLine("<settings>")
-                OutputFile.WriteLine("  <Author>" & Author & "</Author>")
-                OutputFile.WriteLine("  <AE>" & AE & "</AE>")
+                OutputFile.WriteLine("  <Author>" & System.Security.SecurityElement.Escape(Author) & "</Author>")
+                OutputFile.WriteLine("  <AE>" & System.Security.SecurityElement.Escape(AE) & "</AE>")
                 ' -1 is the Visual Basic value of True and 0 is False.
                 OutputFile.WriteLine("  <AutomaticCleanup>-1</AutomaticCleanup>")
                 OutputFile.WriteLine("  <RepairCharacterTextures>-1</RepairCharacterTextures>")
@@ -129,13 +129,13 @@ Partial Public Class Form1
                     Dim settings As String = AppLocation & "\settings.xml"
                     Dim fs = VB.CreateObject("Scripting.FileSystemObject")
 
-                    Dim OutputFile = fs.OpenTextFile(settings, 2, True)
+                    Dim OutputFile = fs.OpenTextFile(settings, 2, True, -1)
 
                     'Creates XML Object
-                    OutputFile.WriteLine("<?xml version=""1.0"" encoding=""utf-8""?>")
+                    OutputFile.WriteLine("<?xml version=""1.0"" encoding=""utf-16""?>")
                     OutputFile.WriteLine("<settings>")
                     OutputFile.WriteLine("  <Author></Author>")
-                    OutputFile.WriteLine("  <AE>" & AE2 & "</AE>")
+                    OutputFile.WriteLine("  <AE>" & System.Security.SecurityElement.Escape(AE2) & "</AE>")
                     OutputFile.WriteLine("  <AutomaticCleanup>-1</AutomaticCleanup>")
                     OutputFile.WriteLine("  <RepairCharacterTextures>-1</RepairCharacterTextures>")
                     OutputFile.WriteLine("  <CreatePlugin>-1</CreatePlugin>")
@@ -182,13 +182,13 @@ Partial Public Class Form1
             Dim settings As String = AppLocation & "\settings.xml"
             Dim fs = VB.CreateObject("Scripting.FileSystemObject")
 
-            Dim OutputFile = fs.OpenTextFile(settings, 2, True)
+            Dim OutputFile = fs.OpenTextFile(settings, 2, True, -1)
 
             'Creates XML Object
-            OutputFile.WriteLine("<?xml version=""1.0"" encoding=""utf-8""?>")
+            OutputFile.WriteLine("<?xml version=""1.0"" encoding=""utf-16""?>")
             OutputFile.WriteLine("<settings>")
             OutputFile.WriteLine("  <Author></Author>")
-            OutputFile.WriteLine("  <AE>" & AEpath & "</AE>")
+            OutputFile.WriteLine("  <AE>" & System.Security.SecurityElement.Escape(AEpath) & "</AE>")
             OutputFile.WriteLine("  <RepairCharacterTextures>-1</RepairCharacterTextures>")
             OutputFile.WriteLine("  <AutomaticCleanup>-1</AutomaticCleanup>")
             OutputFile.WriteLine("  <CreatePlugin>-1</CreatePlugin>")
@@ -266,8 +266,8 @@ Partial Public Class Form1
     End Function
 
     Private Sub Form1_DragEnter(ByVal sender As Object, ByVal e As DragEventArgs) Handles Me.DragEnter
-        ' Accepts whatever effect the drag source offers, so any dragged data may be dropped.
-        e.Effect = e.AllowedEffect
+        ' Accepts whatever effect the drag source offers for dragged files, and refuses other data.
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then e.Effect = e.AllowedEffect Else e.Effect = DragDropEffects.None
     End Sub
 
 End Class

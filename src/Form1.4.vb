@@ -148,7 +148,7 @@ Partial Public Class Form1
 #End Region
 
 #Region "Animated Textures"
-        If (bDDSCount Or bPNGCount Or bJPGCount) = RealFilesCount And RealFilesCount > 0 Then
+        If (bDDSCount + bPNGCount + bJPGCount) = RealFilesCount And RealFilesCount > 0 Then
 
             MsgBox(bDDSCount & " " & bPNGCount & " " & bJPGCount & " " & bTGACount & " " & RealFilesCount)
             MsgBox("OniSplit only supports TGA images for animated textures." & vbNewLine _
@@ -368,6 +368,7 @@ Partial Public Class Form1
                     End If
 
                 End While
+                bMTLFile.Close()
 
                 ' If there is no map_Kd line, or it names another extension, both values are
                 ' cleared. This drops any texture picked from the dropped files.
@@ -376,18 +377,21 @@ Partial Public Class Form1
                 LCase(Path.GetExtension(bMapKdString)) = ".jpg" Or
                 LCase(Path.GetExtension(bMapKdString)) = ".dds" Then
                     ' "map_Kd ." is removed before "map_Kd " so that a leading "./" loses only its
-                    ' dot and keeps the slash the join below needs.
+                    ' dot; the join below drops the slash that is left.
                     bMapKdString = Replace(bMapKdString, "map_Kd .", "")
                     bMapKdString = Replace(bMapKdString, "map_Kd ", "")
                     bMapKdString = Replace(bMapKdString, "/", "\")
 
                     ' Joins the MTL's folder with the map_Kd path. GetDirectoryName returns no
-                    ' trailing backslash, so the path must begin with one. Example: "map_Kd
-                    ' ./tex/wall.tga" becomes "\tex\wall.tga", and with M3GMArg "C:\m\box.mtl" the
-                    ' result is "C:\m\tex\wall.tga".
-                    bMapKdString = Path.GetDirectoryName(M3GMArg) & bMapKdString
+                    ' trailing backslash, so one goes between them. Example: "map_Kd
+                    ' ./tex/wall.tga" becomes "\tex\wall.tga" and "map_Kd wall.tga" stays "wall.tga";
+                    ' with M3GMArg "C:\m\box.mtl" the results are "C:\m\tex\wall.tga" and "C:\m\wall.tga".
+                    bMapKdString = Path.GetDirectoryName(M3GMArg) & "\" & bMapKdString.TrimStart("\"c)
+                    ' A texture that is not there still gives the model its name.
                     If File.Exists(bMapKdString) Then
                         envMapPath = bMapKdString
+                        M3GMArg = Path.GetFileNameWithoutExtension(bMapKdString)
+                    Else
                         M3GMArg = Path.GetFileNameWithoutExtension(bMapKdString)
                     End If
 

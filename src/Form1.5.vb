@@ -24,21 +24,22 @@ Partial Public Class Form1
 
         myProcess.Start()
         ' Output is read to the end before WaitForExit, because waiting first could stall once the
-        ' child fills the redirected pipe.
+        ' child fills the redirected pipe; the error output is read meanwhile for the same reason.
+        Dim StandardErrorReading = myProcess.StandardError.ReadToEndAsync()
         Dim ProcessStandardOutput = myProcess.StandardOutput.ReadToEnd()
-        Dim ProcessStandardError = myProcess.StandardError.ReadToEnd()
+        Dim ProcessStandardError = StandardErrorReading.Result
         myProcess.WaitForExit()
         myProcess.Close()
 
         Dim OniSplitLogFileLocation = My.Forms.Form1.AppLocation & "\ConversionLog.xml"
         If Not File.Exists(OniSplitLogFileLocation) Then
             Dim fso = CreateObject("Scripting.FileSystemObject")
-            ' Mode 2 opens for writing and True creates the file.
-            Dim f = fso.OpenTextFile(OniSplitLogFileLocation, 2, True)
+            ' Mode 2 opens for writing, True creates the file and -1 writes Unicode, as declared.
+            Dim f = fso.OpenTextFile(OniSplitLogFileLocation, 2, True, -1)
             With f
                 ' The en-US culture keeps the "r" date text in fixed English day and month names.
                 Dim culture As New CultureInfo("en-US")
-                .WriteLine("<?xml version=""1.0"" encoding=""utf-8""?>")
+                .WriteLine("<?xml version=""1.0"" encoding=""utf-16""?>")
                 .WriteLine("<ConversionLog>")
                 .WriteLine("  <Entry date=""" & DateTime.Now.ToString("r", culture) & """>")
                 ' Values are escaped by hand here, while the XML literal below escapes embedded

@@ -340,8 +340,8 @@ Partial Public Class Form1
             Dim FilePath = temporaryData & "\" & TXMPname & ".xml"
 
             ' For the FileSystemObject, mode 2 opens for writing and replaces existing content,
-            ' True creates a missing file, and format 0 writes ASCII.
-            Dim f1 = fso.OpenTextFile(FilePath, 2, True, 0)
+            ' True creates a missing file, and format -1 writes Unicode, as declared below.
+            Dim f1 = fso.OpenTextFile(FilePath, 2, True, -1)
 
             Dim f = f1
 
@@ -416,7 +416,7 @@ Partial Public Class Form1
                 argSpeed = textureMaker.tbTexSpeed.Text
             End If
 
-            f.WriteLine("<?xml version=""1.0"" encoding=""utf-8""?>")
+            f.WriteLine("<?xml version=""1.0"" encoding=""utf-16""?>")
             f.WriteLine("<Oni>")
             f.WriteLine("    <Texture>")
             f.WriteLine("        <Flags>" & argExtra & "</Flags>")

@@ -5,8 +5,8 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     Private Sub TextBoxEnvMap_DragEnter(sender As Object, e As DragEventArgs) Handles TextBoxEnvMap.DragEnter
-        ' Any offered effect is accepted here without checking the data format.
-        e.Effect = e.AllowedEffect
+        ' Any offered effect is accepted for dragged files; other data is refused.
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then e.Effect = e.AllowedEffect Else e.Effect = DragDropEffects.None
     End Sub
     Private Sub TextBoxEnvMap_DragDrop(sender As Object, e As DragEventArgs) Handles TextBoxEnvMap.DragDrop
         TextBoxEnvMap.ResetText()
@@ -295,7 +295,7 @@ Partial Public Class Form1
 
     End Sub
     Private Sub tbStandardOutput_DragEnter(sender As Object, e As DragEventArgs) Handles tbStandardOutput.DragEnter
-        e.Effect = e.AllowedEffect
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then e.Effect = e.AllowedEffect Else e.Effect = DragDropEffects.None
     End Sub
     Private Sub tbStandardOutput_DragDrop(sender As Object, e As DragEventArgs) Handles tbStandardOutput.DragDrop
         tbStandardOutput.ResetText()
@@ -317,6 +317,6 @@ Partial Public Class Form1
 
     End Sub
     Private Sub tbFiles_DragEnter(sender As Object, e As DragEventArgs) Handles tbFiles.DragEnter
-        e.Effect = e.AllowedEffect
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then e.Effect = e.AllowedEffect Else e.Effect = DragDropEffects.None
     End Sub
 End Class

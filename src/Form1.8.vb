@@ -80,8 +80,8 @@ Partial Public Class Form1
 
     Private Sub OpenDirectoryToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ctxtOpenStandardOutput.Click
         If tbStandardOutput.Text <> "" Then
-            ' Opens OutputFolderRoot, though the guard only checks the text box.
-            Process.Start("explorer.exe", Chr(34) & OutputFolderRoot & Chr(34))
+            ' Opens the folder the box shows.
+            Process.Start("explorer.exe", Chr(34) & tbStandardOutput.Text & Chr(34))
         End If
     End Sub
 
@@ -105,7 +105,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub tbLevel0_DragEnter(sender As Object, e As DragEventArgs) Handles tbLevel0.DragEnter, tbLevelX.DragEnter
-        e.Effect = e.AllowedEffect
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then e.Effect = e.AllowedEffect Else e.Effect = DragDropEffects.None
     End Sub
 
     ''' <summary>
@@ -191,9 +191,10 @@ Partial Public Class Form1
                 proc.Close()
             Catch
                 MessageBox.Show("Could not start processError")
+                Exit Sub
             End Try
 
-            ' The game launch runs even when the tool failed to start.
+            ' The game launch runs only when the tool started.
             Dim startInfo = New ProcessStartInfo
             ' With shell execute, run_wind.bat is resolved against this working directory.
             startInfo.WorkingDirectory = AEpath

@@ -7,7 +7,8 @@ Public Class onccAnimMerge
     End Sub
 
     Private Sub btTexUp_Click(sender As System.Object, e As System.EventArgs) Handles btTexUp.Click
-        ' Only the first selected row moves. The grid uses full-row selection.
+        ' Only the first selected row moves, if any. The grid uses full-row selection.
+        If dgvTex.SelectedRows.Count = 0 Then Exit Sub
         Dim index As Integer = dgvTex.SelectedRows(0).Index
         ' The top row cannot move up, so index 0 is left as it is.
         If index - 1 < 0 Then Exit Sub
@@ -23,6 +24,7 @@ Public Class onccAnimMerge
     End Sub
 
     Private Sub btTexDown_Click(sender As System.Object, e As System.EventArgs) Handles btTexDown.Click
+        If dgvTex.SelectedRows.Count = 0 Then Exit Sub
         Dim index As Integer = dgvTex.SelectedRows(0).Index
         ' The last row cannot move down. For example, with five rows, index 4 exits here.
         If index + 1 > dgvTex.RowCount - 1 Then Exit Sub

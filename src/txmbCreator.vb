@@ -18,6 +18,8 @@ Public Class txmbCreator
 
         'check dimension
         Dim b As Bitmap = Bitmap.FromFile(tbInput.Text)
+        ' The preview of an image chosen before is released with its file.
+        If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
         PictureBox1.Image = b
         Dim w = b.Width
         Dim h = b.Height
@@ -130,19 +132,21 @@ Public Class txmbCreator
                     Next
                 Next
 
+                If pbConversionStatus.Image IsNot Nothing Then pbConversionStatus.Image.Dispose()
                 pbConversionStatus.Image = bmp
                 'end drawing progress bar
                 CropBitmap(b, tx, ty, sx, sy)
 
             Next xx
         Next yy
+        b.Dispose()
 
         Dim xmlBuilder As String = ""
         Dim xsi = CreateObject("Scripting.FileSystemObject")
         ' Mode 2 opens the file for writing and replaces any earlier contents. True creates the
-        ' file if it is missing.
-        Dim xsi2 = xsi.OpenTextFile(tgt & "\" & tbTxmb.Text & ".xml", 2, True, 0)
-        xsi2.WriteLine("<?xml version=""1.0"" encoding=""utf-8""?>")
+        ' file if it is missing, and -1 writes Unicode, as declared.
+        Dim xsi2 = xsi.OpenTextFile(tgt & "\" & tbTxmb.Text & ".xml", 2, True, -1)
+        xsi2.WriteLine("<?xml version=""1.0"" encoding=""utf-16""?>")
         xsi2.WriteLine("<Oni>")
         xsi2.WriteLine("  <TXMB id=""0"">")
         If rb640.Checked Then
@@ -233,6 +237,7 @@ Public Class txmbCreator
         ElseIf outEx = ".png" Then
             cropped.Save(imgTgt, System.Drawing.Imaging.ImageFormat.Png)
         End If
+        cropped.Dispose()
 
         Try
             Dim OniSplitArguments As String = "-gemipmaps -nouwrap -novwrap "
@@ -284,7 +289,7 @@ Public Class txmbCreator
     End Sub
 
     Private Sub TextBox1_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tbInput.DragEnter
-        e.Effect = e.AllowedEffect
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then e.Effect = e.AllowedEffect Else e.Effect = DragDropEffects.None
     End Sub
 
     Private Sub TextBox1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tbInput.DragDrop

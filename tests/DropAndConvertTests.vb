@@ -39,6 +39,7 @@ Public Class DropAndConvertTests
         WriteSettings()
         Run(Sub()
                 Dim main = Start()
+                Assert.True(RefusesText(main) And RefusesText(main.tbFiles))
                 Drop(main.tbFiles, Input("level1.dat"))
                 Assert.Equal({"XML", "ONI", "XML+DAE+TGA", "ONI+XML+DAE+TGA"}, Entries(main))
                 Drop(main.tbFiles, Input("subtitles.txt"))
@@ -58,8 +59,8 @@ Public Class DropAndConvertTests
 
     <Fact>
     Public Sub TwoTgasMakeAnAnimatedTextureInTheOrderChosen()
-        Dim first As String = Input("fire_01.tga", "one")
-        Dim second As String = Input("fire_02.tga", "two")
+        Dim first As String = Input(Path.Combine("flammé", "fire_01.tga"), "one")
+        Dim second As String = Input(Path.Combine("flammé", "fire_02.tga"), "two")
         WriteSettings()
         Run(Sub()
                 Dim main = Start()
@@ -108,6 +109,10 @@ Public Class DropAndConvertTests
                 Assert.Equal({"DAE"}, Entries(main))
                 Dim merge = Forms.onccAnimMerge
                 Assert.Equal({run1, run2}, merge.dgvTex.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)))
+                ' Up and Down do nothing while no row is selected.
+                merge.dgvTex.ClearSelection()
+                merge.btTexUp.PerformClick()
+                merge.btTexDown.PerformClick()
                 merge.dgvTex.Rows(0).Selected = True
                 merge.btTexDown.PerformClick()
                 merge.btTexReady.PerformClick()
@@ -122,16 +127,26 @@ Public Class DropAndConvertTests
         Dim obj As String = Input("box.obj", "v 0 0 0")
         Dim mtl As String = Input("box.mtl", "newmtl box" & vbLf & "map_Kd ./tex/wall.tga" & vbLf)
         Input(Path.Combine("tex", "wall.tga"))
+        ' A texture named without "./" lies beside the MTL; one that is missing still gives its name.
+        Dim plain As String = Input(Path.Combine("plain", "box.mtl"), "map_Kd stone.tga" & vbLf)
+        Input(Path.Combine("plain", "stone.tga"))
+        Dim missing As String = Input(Path.Combine("missing", "box.mtl"), "map_Kd ./rust.tga" & vbLf)
         WriteSettings()
         Run(Sub()
                 Dim main = Start()
                 Drop(main.tbFiles, obj, mtl)
                 Assert.Equal({"ONI"}, Entries(main))
                 main.btnConvert.PerformClick()
+                For Each other In {plain, missing}
+                    Drop(main.tbFiles, obj, other)
+                    main.btnConvert.PerformClick()
+                Next
             End Sub)
-        Assert.Contains(LogArguments(), Function(a) a.Contains("-create:m3gm") And a.Contains(" -tex:wall "))
+        Dim models = LogArguments().Where(Function(a) a.Contains("-create:m3gm")).Select(Function(a) a.Split({" -tex:"}, StringSplitOptions.None)(1).Split(" "c)(0))
+        Assert.Equal({"rust", "stone", "wall"}, models)
         Assert.True(File.Exists(Path.Combine(AE, "Tools", "OutputFolder", "M3GMbox.oni")))
         Assert.True(File.Exists(Path.Combine(AE, "Tools", "OutputFolder", "TXMPwall.oni")))
+        Assert.True(File.Exists(Path.Combine(AE, "Tools", "OutputFolder", "TXMPstone.oni")))
     End Sub
 
     <Fact>

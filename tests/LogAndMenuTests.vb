@@ -12,6 +12,9 @@ Public Class LogAndMenuTests
         WriteSettings()
         Run(Sub()
                 Dim main = Start()
+                ' A program that fills its error output before it ends its standard output, called
+                ' first, so that the log is started with its non-ASCII text.
+                Form1.GetProcessText("/bin/sh", "-c ""head -c 200000 /dev/zero | tr '\0' e >&2; echo done"" été", Root)
                 Drop(main.tbFiles, gone)
                 File.Delete(gone)
                 main.btnConvert.PerformClick()
@@ -19,9 +22,10 @@ Public Class LogAndMenuTests
                 main.btnConvert.PerformClick()
             End Sub)
         ' The newest entry is at the top.
-        Assert.Equal(2, LogEntries().Length)
+        Assert.Equal(3, LogEntries().Length)
         Assert.Contains(oni, LogEntries()(0).Element("Arguments").Value)
         Assert.Contains("Input file not found", LogEntries()(1).Element("StandardError").Value)
+        Assert.Equal({"-c ""head -c 200000 /dev/zero | tr '\0' e >&2; echo done"" été", "200000"}, {LogEntries()(2).Element("Arguments").Value, CStr(LogEntries()(2).Element("StandardError").Value.Length)})
         Assert.EndsWith("|" & AppLocation & "\ConversionLog.xml", Calls().Single())
     End Sub
 
@@ -85,6 +89,20 @@ Public Class LogAndMenuTests
                 editor.RichTextBox1.SelectAll()
                 editor.CToolStripMenuItem.PerformClick()
                 Assert.Equal("var int a = 0;" & vbLf & "a = 1;", editor.RichTextBox1.Text)
+
+                ' A snippet goes in while the clipboard holds no text.
+                Clipboard.Clear()
+                editor.RichTextBox1.Text = ""
+                editor.BoolToolStripMenuItem.PerformClick()
+                Assert.StartsWith("var bool vname = truefalse;", editor.RichTextBox1.Text)
+                ' A document tab made from the "+" tab takes typing without a message.
+                editor.tcBslDocuments.SelectedIndex = 1
+                Raise(editor.tcBslDocuments, "OnClick", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+                Dim document = editor.tcBslDocuments.TabPages(1).Controls("RichTextBox1")
+                document.Text = "ab"
+                Raise(document, "OnKeyDown", New KeyEventArgs(Keys.B))
+                Assert.Equal({"NewDocument*", "NewDocument*", "   +"}, editor.tcBslDocuments.TabPages.Cast(Of TabPage).Select(Function(t) t.Text))
             End Sub)
+        Assert.Empty(Messages)
     End Sub
 End Class

@@ -115,8 +115,9 @@ Public MustInherit Class ProgramTest
                 End Try
             End Sub)
         thread.SetApartmentState(ApartmentState.STA)
+        thread.IsBackground = True
         thread.Start()
-        thread.Join()
+        Assert.True(thread.Join(TimeSpan.FromMinutes(2)), "The program hung.")
         If failure IsNot Nothing Then ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
@@ -157,6 +158,15 @@ Public MustInherit Class ProgramTest
         Dim data As New DataObject(DataFormats.FileDrop, paths)
         Raise(target, "OnDragDrop", New DragEventArgs(data, 0, 0, 0, DragDropEffects.All, DragDropEffects.Copy))
     End Sub
+
+    ''' <summary>
+    ''' Drags plain text, not files, over a control and tells whether the control refuses it.
+    ''' </summary>
+    Protected Function RefusesText(target As Control) As Boolean
+        Dim args As New DragEventArgs(New DataObject(DataFormats.Text, "text"), 0, 0, 0, DragDropEffects.All, DragDropEffects.Copy)
+        Raise(target, "OnDragEnter", args)
+        Return args.Effect = DragDropEffects.None
+    End Function
 
     ''' <summary>
     ''' A click as the user makes it; a check box changes its state first.

@@ -12,14 +12,17 @@ Public Class StartTests
         Assert.Contains(Messages, Function(m) m.Contains("AE not found. GUI not functional."))
         Assert.False(File.Exists(SettingsFile))
 
-        Answers.Enqueue(AE)
+        ' A folder whose path is not plain ASCII.
+        Dim chosen As String = Path.Combine(Root, "Spiele für Oni", "AE")
+        Directory.CreateDirectory(chosen)
+        Answers.Enqueue(chosen)
         Run(Sub()
                 Dim main = Start()
                 Assert.True(main.cbFoundAE.Checked)
-                Assert.Equal(Output, main.tbStandardOutput.Text)
+                Assert.Equal(chosen & "\Tools\OutputFolder", main.tbStandardOutput.Text)
             End Sub)
-        Assert.Equal(AE, Setting("AE"))
-        Assert.True(Directory.Exists(Output))
+        Assert.Equal(chosen, Setting("AE"))
+        Assert.True(Directory.Exists(chosen & "\Tools\OutputFolder"))
     End Sub
 
     <Fact>

@@ -25,6 +25,7 @@ Public Class TextureTests
         Run(Sub()
                 Dim main = Start()
                 Drop(main.tbFiles, wall)
+                Assert.True(RefusesText(main.TextBoxEnvMap))
                 Drop(main.TextBoxEnvMap, shine)
                 Assert.Equal("shine", main.TextBoxEnvMap.Text)
                 Assert.True(main.radioTexARGB32.Checked)
@@ -45,6 +46,7 @@ Public Class TextureTests
                 Dim main = Start()
                 main.TXMBToolStripMenuItem.PerformClick()
                 Dim creator = Forms.txmbCreator
+                Assert.True(RefusesText(creator.tbInput))
                 Drop(creator.tbInput, small)
                 creator.btConvertTxmb.PerformClick()
                 Drop(creator.tbInput, intro)

@@ -11,11 +11,11 @@ Namespace Scripting
 
         ''' <summary>
         ''' iomode 2 writes anew and 8 appends; create makes a missing file; format -1 is Unicode,
-        ''' the others UTF-8 without a byte order mark.
+        ''' the others the ANSI code page, here Windows-1252 as on a Western system.
         ''' </summary>
         Public Function OpenTextFile(path As String, Optional iomode As Integer = 1, Optional create As Boolean = False, Optional format As Integer = 0) As TextStream
             If Not create AndAlso Not File.Exists(path) Then Throw New FileNotFoundException("File not found", path)
-            Return New TextStream(New StreamWriter(path, iomode = 8, If(format = -1, Encoding.Unicode, New UTF8Encoding(False))))
+            Return New TextStream(New StreamWriter(path, iomode = 8, If(format = -1, Encoding.Unicode, Encoding.GetEncoding(1252))))
         End Function
 
         ''' <summary>
