@@ -387,13 +387,11 @@ Partial Public Class Form1
                     ' ./tex/wall.tga" becomes "\tex\wall.tga" and "map_Kd wall.tga" stays "wall.tga";
                     ' with M3GMArg "C:\m\box.mtl" the results are "C:\m\tex\wall.tga" and "C:\m\wall.tga".
                     bMapKdString = Path.GetDirectoryName(M3GMArg) & "\" & bMapKdString.TrimStart("\"c)
-                    ' A texture that is not there still gives the model its name.
                     If File.Exists(bMapKdString) Then
                         envMapPath = bMapKdString
-                        M3GMArg = Path.GetFileNameWithoutExtension(bMapKdString)
-                    Else
-                        M3GMArg = Path.GetFileNameWithoutExtension(bMapKdString)
                     End If
+                    ' A texture that is not there still gives the model its name.
+                    M3GMArg = Path.GetFileNameWithoutExtension(bMapKdString)
 
 
                 Else
