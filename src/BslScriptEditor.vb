@@ -104,7 +104,7 @@ Public Class BslScriptEditor
         RichTextBox1.SelectionStart = RichTextBox1.SelectionStart - 3
     End Sub
 
-    Private Sub CheckBox2_CheckedChanged(sender As Object, e As EventArgs) Handles cbAssociateBSL.CheckedChanged
+    Private Sub cbAssociateBSL_CheckedChanged(sender As Object, e As EventArgs) Handles cbAssociateBSL.CheckedChanged
         MsgBox("bsl")
     End Sub
 

@@ -610,7 +610,7 @@ Partial Public Class Form1
     ''' Picks the output root from the ticked level boxes, falling back to a folder under AEpath,
     ''' then opens it in Explorer.
     ''' </summary>
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles showOutputFolder.Click
+    Private Sub showOutputFolder_Click(sender As Object, e As EventArgs) Handles showOutputFolder.Click
 
         ' Reads root level and checks if ONCCpath exists. For each it decides in which folder it will
 

@@ -8,7 +8,7 @@ Partial Public Class Form1
 
     'Required by the Windows Form Designer
 
-    Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles ctxtItemRestoreLevel0plugin.Click
+    Private Sub ctxtItemRestoreLevel0plugin_Click(sender As Object, e As EventArgs) Handles ctxtItemRestoreLevel0plugin.Click
 
 
         ' Late-bound MSXML object. Async "False" makes Load block until the file is parsed, so the
@@ -78,7 +78,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub OpenDirectoryToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ctxtOpenStandardOutput.Click
+    Private Sub ctxtOpenStandardOutput_Click(sender As Object, e As EventArgs) Handles ctxtOpenStandardOutput.Click
         If tbStandardOutput.Text <> "" Then
             ' Opens the folder the box shows.
             Process.Start("explorer.exe", Chr(34) & tbStandardOutput.Text & Chr(34))

@@ -109,13 +109,13 @@ Partial Public Class Form1
     ''' Click, not CheckedChanged, is handled, so only user clicks are saved. Checked already holds
     ''' the new value when Click fires.
     ''' </summary>
-    Private Sub CheckBoxCopyToPlugin_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxCopyToPlugin.Click
+    Private Sub CheckBoxCopyToPlugin_Click(sender As Object, e As EventArgs) Handles CheckBoxCopyToPlugin.Click
         changeSettings(sender.Name, sender.Checked)
     End Sub
-    Private Sub CheckBoxTestPlugin_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxTestPlugin.Click
+    Private Sub CheckBoxTestPlugin_Click(sender As Object, e As EventArgs) Handles CheckBoxTestPlugin.Click
         changeSettings(sender.Name, sender.Checked)
     End Sub
-    Private Sub CheckBoxCleanUp_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxCleanUp.Click
+    Private Sub CheckBoxCleanUp_Click(sender As Object, e As EventArgs) Handles CheckBoxCleanUp.Click
         changeSettings(sender.Name, sender.Checked)
     End Sub
     Private Sub OutputOptions_Click(sender As Object, e As EventArgs) Handles cbRecursiveXmlExport.Click, cbCopyToLevel0.Click, cbCopyToLevelX.Click, cbSmartOutput.Click
@@ -205,7 +205,7 @@ Partial Public Class Form1
             MessageBox.Show("Could not start process find notepad or settings file.")
         End Try
     End Sub
-    Private Sub CheckBoxRepairCharacterTextures_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxRepairCharacterTextures.Click
+    Private Sub CheckBoxRepairCharacterTextures_Click(sender As Object, e As EventArgs) Handles CheckBoxRepairCharacterTextures.Click
         changeSettings(sender.Name, sender.Checked)
     End Sub
     Private Sub CheckBox3_CheckedChanged(sender As Object, e As EventArgs)
@@ -213,10 +213,9 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Despite the name, this handles Click. It only opens textureMaker when combo is
-    ''' "TXMPanimated".
+    ''' It only opens textureMaker when combo is "TXMPanimated".
     ''' </summary>
-    Public Sub gbTex_Enter(sender As Object, e As EventArgs) Handles gbTex.Click
+    Public Sub gbTex_Click(sender As Object, e As EventArgs) Handles gbTex.Click
         If combo = "TXMPanimated" Then
             textureMaker.WindowState = FormWindowState.Normal
             textureMaker.Show()

@@ -33,7 +33,7 @@ Public Class textureMaker
     ''' Swaps the cell values, not the rows, then moves the selection so repeated clicks keep moving
     ''' the same file; the top row stays put.
     ''' </summary>
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles btTexUp.Click
+    Private Sub btTexUp_Click(sender As Object, e As EventArgs) Handles btTexUp.Click
         If dgvTex.SelectedRows.Count = 0 Then Exit Sub
         Dim idx As Integer = dgvTex.SelectedRows.Item(0).Index
         If idx - 1 < 0 Then

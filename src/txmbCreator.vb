@@ -3,7 +3,7 @@ Public Class txmbCreator
     Dim tgt As String = "" 'target path
     Dim imgPart = 0
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles btConvertTxmb.Click
+    Private Sub btConvertTxmb_Click(sender As Object, e As EventArgs) Handles btConvertTxmb.Click
         ' CropBitmap builds its paths from tgt, so tgt must be set before the conversion runs.
         tgt = Form1.OutputFolderRoot
         convertTxmb()
@@ -288,11 +288,11 @@ Public Class txmbCreator
 
     End Sub
 
-    Private Sub TextBox1_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tbInput.DragEnter
+    Private Sub tbInput_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tbInput.DragEnter
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then e.Effect = e.AllowedEffect Else e.Effect = DragDropEffects.None
     End Sub
 
-    Private Sub TextBox1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tbInput.DragDrop
+    Private Sub tbInput_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tbInput.DragDrop
         tbInput.ResetText()
         Dim s() As String = e.Data.GetData(DataFormats.FileDrop)
 
@@ -353,7 +353,7 @@ Public Class txmbCreator
         End If
     End Sub
 
-    Private Sub RadioButton2_CheckedChanged(sender As Object, e As EventArgs) Handles rb512.CheckedChanged, rb256.CheckedChanged
+    Private Sub rb512_CheckedChanged(sender As Object, e As EventArgs) Handles rb512.CheckedChanged, rb256.CheckedChanged
         If rb512.Checked = True Then
             cbApplyToXSI.Enabled = True
         Else
