@@ -24,8 +24,8 @@ Partial Class BslScriptEditor
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(BslScriptEditor))
-        Me.Button1 = New System.Windows.Forms.Button()
-        Me.Button2 = New System.Windows.Forms.Button()
+        Me.btLoad = New System.Windows.Forms.Button()
+        Me.btSave = New System.Windows.Forms.Button()
         Me.Button3 = New System.Windows.Forms.Button()
         Me.Button4 = New System.Windows.Forms.Button()
         Me.Button5 = New System.Windows.Forms.Button()
@@ -33,9 +33,9 @@ Partial Class BslScriptEditor
         Me.TabPage1 = New System.Windows.Forms.TabPage()
         Me.StatusStrip1 = New System.Windows.Forms.StatusStrip()
         Me.ToolStripStatusLabel3 = New System.Windows.Forms.ToolStripStatusLabel()
-        Me.ToolStripStatusLabel4 = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.LineToolStripStatusLabel = New System.Windows.Forms.ToolStripStatusLabel()
         Me.ToolStripStatusLabel1 = New System.Windows.Forms.ToolStripStatusLabel()
-        Me.ToolStripStatusLabel2 = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.PosToolStripStatusLabel = New System.Windows.Forms.ToolStripStatusLabel()
         Me.RichTextBox1 = New System.Windows.Forms.RichTextBox()
         Me.ctxtCodeSnippets = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.VarToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -51,7 +51,7 @@ Partial Class BslScriptEditor
         Me.TabPage2 = New System.Windows.Forms.TabPage()
         Me.ctxtSelectionOptions = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.CommentOutToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.CToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.UncommentToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
         Me.Button6 = New System.Windows.Forms.Button()
         Me.Button7 = New System.Windows.Forms.Button()
@@ -70,23 +70,23 @@ Partial Class BslScriptEditor
         Me.ctxtSelectionOptions.SuspendLayout()
         Me.SuspendLayout()
         '
-        'Button1
+        'btLoad
         '
-        Me.Button1.Location = New System.Drawing.Point(12, 27)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(75, 23)
-        Me.Button1.TabIndex = 0
-        Me.Button1.Text = "load"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.btLoad.Location = New System.Drawing.Point(12, 27)
+        Me.btLoad.Name = "btLoad"
+        Me.btLoad.Size = New System.Drawing.Size(75, 23)
+        Me.btLoad.TabIndex = 0
+        Me.btLoad.Text = "load"
+        Me.btLoad.UseVisualStyleBackColor = True
         '
-        'Button2
+        'btSave
         '
-        Me.Button2.Location = New System.Drawing.Point(12, 56)
-        Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(75, 23)
-        Me.Button2.TabIndex = 1
-        Me.Button2.Text = "save"
-        Me.Button2.UseVisualStyleBackColor = True
+        Me.btSave.Location = New System.Drawing.Point(12, 56)
+        Me.btSave.Name = "btSave"
+        Me.btSave.Size = New System.Drawing.Size(75, 23)
+        Me.btSave.TabIndex = 1
+        Me.btSave.Text = "save"
+        Me.btSave.UseVisualStyleBackColor = True
         '
         'Button3
         '
@@ -144,7 +144,7 @@ Partial Class BslScriptEditor
         '
         'StatusStrip1
         '
-        Me.StatusStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripStatusLabel3, Me.ToolStripStatusLabel4, Me.ToolStripStatusLabel1, Me.ToolStripStatusLabel2})
+        Me.StatusStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripStatusLabel3, Me.LineToolStripStatusLabel, Me.ToolStripStatusLabel1, Me.PosToolStripStatusLabel})
         Me.StatusStrip1.Location = New System.Drawing.Point(3, 306)
         Me.StatusStrip1.Name = "StatusStrip1"
         Me.StatusStrip1.Size = New System.Drawing.Size(829, 22)
@@ -158,10 +158,10 @@ Partial Class BslScriptEditor
         Me.ToolStripStatusLabel3.Size = New System.Drawing.Size(32, 17)
         Me.ToolStripStatusLabel3.Text = "Line:"
         '
-        'ToolStripStatusLabel4
+        'LineToolStripStatusLabel
         '
-        Me.ToolStripStatusLabel4.Name = "ToolStripStatusLabel4"
-        Me.ToolStripStatusLabel4.Size = New System.Drawing.Size(0, 17)
+        Me.LineToolStripStatusLabel.Name = "LineToolStripStatusLabel"
+        Me.LineToolStripStatusLabel.Size = New System.Drawing.Size(0, 17)
         '
         'ToolStripStatusLabel1
         '
@@ -169,10 +169,10 @@ Partial Class BslScriptEditor
         Me.ToolStripStatusLabel1.Size = New System.Drawing.Size(29, 17)
         Me.ToolStripStatusLabel1.Text = "Pos:"
         '
-        'ToolStripStatusLabel2
+        'PosToolStripStatusLabel
         '
-        Me.ToolStripStatusLabel2.Name = "ToolStripStatusLabel2"
-        Me.ToolStripStatusLabel2.Size = New System.Drawing.Size(0, 17)
+        Me.PosToolStripStatusLabel.Name = "PosToolStripStatusLabel"
+        Me.PosToolStripStatusLabel.Size = New System.Drawing.Size(0, 17)
         '
         'RichTextBox1
         '
@@ -269,7 +269,7 @@ Partial Class BslScriptEditor
         '
         'ctxtSelectionOptions
         '
-        Me.ctxtSelectionOptions.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CommentOutToolStripMenuItem, Me.CToolStripMenuItem})
+        Me.ctxtSelectionOptions.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CommentOutToolStripMenuItem, Me.UncommentToolStripMenuItem})
         Me.ctxtSelectionOptions.Name = "ctxtSelectionOptions"
         Me.ctxtSelectionOptions.Size = New System.Drawing.Size(156, 48)
         '
@@ -279,11 +279,11 @@ Partial Class BslScriptEditor
         Me.CommentOutToolStripMenuItem.Size = New System.Drawing.Size(155, 22)
         Me.CommentOutToolStripMenuItem.Text = "add multi #"
         '
-        'CToolStripMenuItem
+        'UncommentToolStripMenuItem
         '
-        Me.CToolStripMenuItem.Name = "CToolStripMenuItem"
-        Me.CToolStripMenuItem.Size = New System.Drawing.Size(155, 22)
-        Me.CToolStripMenuItem.Text = "remove multi #"
+        Me.UncommentToolStripMenuItem.Name = "UncommentToolStripMenuItem"
+        Me.UncommentToolStripMenuItem.Size = New System.Drawing.Size(155, 22)
+        Me.UncommentToolStripMenuItem.Text = "remove multi #"
         '
         'MenuStrip1
         '
@@ -399,8 +399,8 @@ Partial Class BslScriptEditor
         Me.Controls.Add(Me.Button5)
         Me.Controls.Add(Me.Button4)
         Me.Controls.Add(Me.Button3)
-        Me.Controls.Add(Me.Button2)
-        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.btSave)
+        Me.Controls.Add(Me.btLoad)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MainMenuStrip = Me.MenuStrip1
         Me.Name = "BslScriptEditor"
@@ -416,8 +416,8 @@ Partial Class BslScriptEditor
         Me.PerformLayout()
 
     End Sub
-    Friend WithEvents Button1 As System.Windows.Forms.Button
-    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents btLoad As System.Windows.Forms.Button
+    Friend WithEvents btSave As System.Windows.Forms.Button
     Friend WithEvents Button3 As System.Windows.Forms.Button
     Friend WithEvents Button4 As System.Windows.Forms.Button
     Friend WithEvents Button5 As System.Windows.Forms.Button
@@ -430,7 +430,7 @@ Partial Class BslScriptEditor
     Friend WithEvents LoadSavepointToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
     Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents ToolStripStatusLabel2 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents PosToolStripStatusLabel As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents VarToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents BoolToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents IntToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -439,10 +439,10 @@ Partial Class BslScriptEditor
     Friend WithEvents FuncToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ctxtSelectionOptions As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents CommentOutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents CToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UncommentToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
     Friend WithEvents ToolStripStatusLabel3 As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents ToolStripStatusLabel4 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents LineToolStripStatusLabel As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents IfAndToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents IfToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Button6 As System.Windows.Forms.Button

@@ -5,8 +5,8 @@ Public Class BslScriptEditor
         Dim Line As Integer = RichTextBox1.GetLineFromCharIndex(Pos)
         Dim FirstCharAtLine = RichTextBox1.GetFirstCharIndexFromLine(Line)
         Dim PosAtLine = Pos - FirstCharAtLine
-        ToolStripStatusLabel2.Text = RichTextBox1.SelectionStart - FirstCharAtLine
-        ToolStripStatusLabel4.Text = Line
+        PosToolStripStatusLabel.Text = RichTextBox1.SelectionStart - FirstCharAtLine
+        LineToolStripStatusLabel.Text = Line
     End Sub
 
     Private Sub RichTextBox1_MouseUp(sender As Object, e As MouseEventArgs) Handles RichTextBox1.MouseUp
@@ -37,12 +37,12 @@ Public Class BslScriptEditor
             Dim Line As Integer = RichTextBox1.GetLineFromCharIndex(Pos)
             Dim FirstCharAtLine = RichTextBox1.GetFirstCharIndexFromLine(Line)
             Dim PosAtLine = Pos - FirstCharAtLine
-            ToolStripStatusLabel2.Text = PosAtLine
+            PosToolStripStatusLabel.Text = PosAtLine
 
         Next
     End Sub
 
-    Private Sub CToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CToolStripMenuItem.Click
+    Private Sub CToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles UncommentToolStripMenuItem.Click
         Dim sel As String = RichTextBox1.SelectedText
         Try
             ' Removes every "#" in the selection, not just those at line starts: "#a # b" becomes
@@ -126,7 +126,7 @@ Public Class BslScriptEditor
                             tcBslDocuments.TabPages(tcBslDocuments.TabCount - 1).Text = "NewDocument*"
 
                             Dim rtb2 = New RichTextBox
-                            ' Button1_Click and Button2_Click find the editor by this name, and
+                            ' btLoad_Click and btSave_Click find the editor by this name, and
                             ' the key lookup ignores case.
                             rtb2.Name = "RichTextbox1"
                             rtb2.Size = New Size(823, 293)
@@ -177,8 +177,8 @@ Public Class BslScriptEditor
     ''' first document.
     ''' </summary>
     Private Sub trackinput(sender As Object, e As KeyEventArgs)
-        ToolStripStatusLabel2.Text = sender.SelectionStart - sender.GetFirstCharIndexFromLine(sender.GetLineFromCharIndex(sender.SelectionStart))
-        ToolStripStatusLabel4.Text = sender.GetLineFromCharIndex(sender.SelectionStart)
+        PosToolStripStatusLabel.Text = sender.SelectionStart - sender.GetFirstCharIndexFromLine(sender.GetLineFromCharIndex(sender.SelectionStart))
+        LineToolStripStatusLabel.Text = sender.GetLineFromCharIndex(sender.SelectionStart)
     End Sub
 
     Private Sub onCheckedChanged(sender As Object, e As EventArgs)
@@ -190,7 +190,7 @@ Public Class BslScriptEditor
 
     End Sub
 
-    Public Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+    Public Sub btLoad_Click(sender As Object, e As EventArgs) Handles btLoad.Click
         Dim ofd As New OpenFileDialog
         Dim loadFromFolder = Form1.AEpath
         ' Opens in the IGMD subfolder when it exists, otherwise in Form1.AEpath itself.
@@ -217,7 +217,7 @@ Public Class BslScriptEditor
 
     End Sub
 
-    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+    Private Sub btSave_Click(sender As Object, e As EventArgs) Handles btSave.Click
         MsgBox(tcBslDocuments.TabPages(tcBslDocuments.SelectedIndex).Controls("RichTextBox1").Text)
     End Sub
 End Class

@@ -360,7 +360,7 @@ Partial Public Class Form1
                 argExtra = argExtra & "DisableVWrap "
             End If
 
-            If textureMaker.cbTexAdaptiveBlend.Checked = True Then
+            If textureMaker.cbTexAdditiveBlend.Checked = True Then
                 argExtra = argExtra & "AdditiveBlend "
             End If
 

@@ -65,7 +65,7 @@ Partial Public Class Form1
         Me.ShowLogToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.DeleteLogToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.HelpToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.CreditsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.cbRecursiveXmlExport = New System.Windows.Forms.CheckBox()
         Me.cbCopyToLevel0 = New System.Windows.Forms.CheckBox()
         Me.cbCopyToLevelX = New System.Windows.Forms.CheckBox()
@@ -75,9 +75,9 @@ Partial Public Class Form1
         Me.Button12 = New System.Windows.Forms.Button()
         Me.Button11 = New System.Windows.Forms.Button()
         Me.Button10 = New System.Windows.Forms.Button()
-        Me.Button9 = New System.Windows.Forms.Button()
+        Me.btTxmbCreator = New System.Windows.Forms.Button()
         Me.Button8 = New System.Windows.Forms.Button()
-        Me.Button7 = New System.Windows.Forms.Button()
+        Me.btXmlEditor = New System.Windows.Forms.Button()
         Me.btBslScriptEditor = New System.Windows.Forms.Button()
         Me.Button5 = New System.Windows.Forms.Button()
         Me.Button4 = New System.Windows.Forms.Button()
@@ -408,7 +408,7 @@ Partial Public Class Form1
         'ctxTbLevel0plugin
         '
         Me.ctxTbLevel0plugin.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ctxtItemRestoreLevel0plugin, Me.OpenDirectoryToolStripMenuItem, Me.BuildAndRunOniToolStripMenuItem})
-        Me.ctxTbLevel0plugin.Name = "ctxtTbStandardOutput"
+        Me.ctxTbLevel0plugin.Name = "ctxTbLevel0plugin"
         Me.ctxTbLevel0plugin.Size = New System.Drawing.Size(205, 70)
         '
         'ctxtItemRestoreLevel0plugin
@@ -448,7 +448,7 @@ Partial Public Class Form1
         'ctxTbLevelXplugin
         '
         Me.ctxTbLevelXplugin.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ctxtItemRestoreLevelXplugin, Me.OpenDirectory2ToolStripMenuItem})
-        Me.ctxTbLevelXplugin.Name = "ctxtTbStandardOutput"
+        Me.ctxTbLevelXplugin.Name = "ctxTbLevelXplugin"
         Me.ctxTbLevelXplugin.Size = New System.Drawing.Size(188, 48)
         '
         'ctxtItemRestoreLevelXplugin
@@ -604,7 +604,7 @@ Partial Public Class Form1
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolsToolStripMenuItem, Me.OpenAEGDFToolStripMenuItem, Me.SettingsToolStripMenuItem, Me.LogToolStripMenuItem, Me.TemporaryDataFolderToolStripMenuItem, Me.HelpToolStripMenuItem, Me.ToolStripMenuItem1})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolsToolStripMenuItem, Me.OpenAEGDFToolStripMenuItem, Me.SettingsToolStripMenuItem, Me.LogToolStripMenuItem, Me.TemporaryDataFolderToolStripMenuItem, Me.HelpToolStripMenuItem, Me.CreditsToolStripMenuItem})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(792, 24)
@@ -654,11 +654,11 @@ Partial Public Class Form1
         Me.HelpToolStripMenuItem.Size = New System.Drawing.Size(44, 20)
         Me.HelpToolStripMenuItem.Text = "Help"
         '
-        'ToolStripMenuItem1
+        'CreditsToolStripMenuItem
         '
-        Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
-        Me.ToolStripMenuItem1.Size = New System.Drawing.Size(56, 20)
-        Me.ToolStripMenuItem1.Text = "Credits"
+        Me.CreditsToolStripMenuItem.Name = "CreditsToolStripMenuItem"
+        Me.CreditsToolStripMenuItem.Size = New System.Drawing.Size(56, 20)
+        Me.CreditsToolStripMenuItem.Text = "Credits"
         '
         'cbRecursiveXmlExport
         '
@@ -718,9 +718,9 @@ Partial Public Class Form1
         Me.GroupBox1.Controls.Add(Me.Button12)
         Me.GroupBox1.Controls.Add(Me.Button11)
         Me.GroupBox1.Controls.Add(Me.Button10)
-        Me.GroupBox1.Controls.Add(Me.Button9)
+        Me.GroupBox1.Controls.Add(Me.btTxmbCreator)
         Me.GroupBox1.Controls.Add(Me.Button8)
-        Me.GroupBox1.Controls.Add(Me.Button7)
+        Me.GroupBox1.Controls.Add(Me.btXmlEditor)
         Me.GroupBox1.Controls.Add(Me.btBslScriptEditor)
         Me.GroupBox1.Controls.Add(Me.Button5)
         Me.GroupBox1.Controls.Add(Me.Button4)
@@ -767,16 +767,16 @@ Partial Public Class Form1
         Me.Button10.UseVisualStyleBackColor = True
         Me.Button10.Visible = False
         '
-        'Button9
+        'btTxmbCreator
         '
-        Me.Button9.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Button9.Location = New System.Drawing.Point(6, 255)
-        Me.Button9.Name = "Button9"
-        Me.Button9.Size = New System.Drawing.Size(177, 23)
-        Me.Button9.TabIndex = 8
-        Me.Button9.Text = "TXMB creator"
-        Me.Button9.UseVisualStyleBackColor = True
-        Me.Button9.Visible = False
+        Me.btTxmbCreator.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btTxmbCreator.Location = New System.Drawing.Point(6, 255)
+        Me.btTxmbCreator.Name = "btTxmbCreator"
+        Me.btTxmbCreator.Size = New System.Drawing.Size(177, 23)
+        Me.btTxmbCreator.TabIndex = 8
+        Me.btTxmbCreator.Text = "TXMB creator"
+        Me.btTxmbCreator.UseVisualStyleBackColor = True
+        Me.btTxmbCreator.Visible = False
         '
         'Button8
         '
@@ -788,15 +788,15 @@ Partial Public Class Form1
         Me.Button8.UseVisualStyleBackColor = True
         Me.Button8.Visible = False
         '
-        'Button7
+        'btXmlEditor
         '
-        Me.Button7.Location = New System.Drawing.Point(6, 197)
-        Me.Button7.Name = "Button7"
-        Me.Button7.Size = New System.Drawing.Size(177, 23)
-        Me.Button7.TabIndex = 6
-        Me.Button7.Text = "XML editor"
-        Me.Button7.UseVisualStyleBackColor = True
-        Me.Button7.Visible = False
+        Me.btXmlEditor.Location = New System.Drawing.Point(6, 197)
+        Me.btXmlEditor.Name = "btXmlEditor"
+        Me.btXmlEditor.Size = New System.Drawing.Size(177, 23)
+        Me.btXmlEditor.TabIndex = 6
+        Me.btXmlEditor.Text = "XML editor"
+        Me.btXmlEditor.UseVisualStyleBackColor = True
+        Me.btXmlEditor.Visible = False
         '
         'btBslScriptEditor
         '

@@ -24,7 +24,7 @@ Partial Class textureMaker
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(textureMaker))
         Me.GroupBoxTex = New System.Windows.Forms.GroupBox()
-        Me.cbTexAdaptiveBlend = New System.Windows.Forms.CheckBox()
+        Me.cbTexAdditiveBlend = New System.Windows.Forms.CheckBox()
         Me.tbTexFileName = New System.Windows.Forms.TextBox()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.tbTexSpeed = New System.Windows.Forms.TextBox()
@@ -47,7 +47,7 @@ Partial Class textureMaker
         '
         'GroupBoxTex
         '
-        Me.GroupBoxTex.Controls.Add(Me.cbTexAdaptiveBlend)
+        Me.GroupBoxTex.Controls.Add(Me.cbTexAdditiveBlend)
         Me.GroupBoxTex.Controls.Add(Me.tbTexFileName)
         Me.GroupBoxTex.Controls.Add(Me.Label2)
         Me.GroupBoxTex.Controls.Add(Me.tbTexSpeed)
@@ -64,17 +64,17 @@ Partial Class textureMaker
         Me.GroupBoxTex.TabStop = False
         Me.GroupBoxTex.Text = "Texture options"
         '
-        'cbTexAdaptiveBlend
+        'cbTexAdditiveBlend
         '
-        Me.cbTexAdaptiveBlend.AutoSize = True
-        Me.cbTexAdaptiveBlend.Checked = True
-        Me.cbTexAdaptiveBlend.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.cbTexAdaptiveBlend.Location = New System.Drawing.Point(18, 50)
-        Me.cbTexAdaptiveBlend.Name = "cbTexAdaptiveBlend"
-        Me.cbTexAdaptiveBlend.Size = New System.Drawing.Size(91, 17)
-        Me.cbTexAdaptiveBlend.TabIndex = 22
-        Me.cbTexAdaptiveBlend.Text = "AdditiveBlend"
-        Me.cbTexAdaptiveBlend.UseVisualStyleBackColor = True
+        Me.cbTexAdditiveBlend.AutoSize = True
+        Me.cbTexAdditiveBlend.Checked = True
+        Me.cbTexAdditiveBlend.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.cbTexAdditiveBlend.Location = New System.Drawing.Point(18, 50)
+        Me.cbTexAdditiveBlend.Name = "cbTexAdditiveBlend"
+        Me.cbTexAdditiveBlend.Size = New System.Drawing.Size(91, 17)
+        Me.cbTexAdditiveBlend.TabIndex = 22
+        Me.cbTexAdditiveBlend.Text = "AdditiveBlend"
+        Me.cbTexAdditiveBlend.UseVisualStyleBackColor = True
         '
         'tbTexFileName
         '
@@ -255,7 +255,7 @@ Partial Class textureMaker
     Friend WithEvents dgvTex As System.Windows.Forms.DataGridView
     Friend WithEvents btTexUp As Button
     Friend WithEvents btTexDown As Button
-    Friend WithEvents cbTexAdaptiveBlend As CheckBox
+    Friend WithEvents cbTexAdditiveBlend As CheckBox
     Friend WithEvents btTexReady As Button
     Friend WithEvents Column1 As DataGridViewTextBoxColumn
 End Class

@@ -14,7 +14,7 @@ Public Class textureMaker
         TexData(2) = radioTexRandomOrder.Checked
         TexData(3) = cbTexUseLocalTime.Checked
         TexData(4) = cbTexIgnoreGlobalTime.Checked
-        TexData(5) = cbTexAdaptiveBlend.Checked
+        TexData(5) = cbTexAdditiveBlend.Checked
         TexData(6) = tbTexSpeed.Text
         TexData(7) = tbTexFileName.Text
 
@@ -92,7 +92,7 @@ Public Class textureMaker
         TexData(2) = radioTexRandomOrder.Checked
         TexData(3) = cbTexUseLocalTime.Checked
         TexData(4) = cbTexIgnoreGlobalTime.Checked
-        TexData(5) = cbTexAdaptiveBlend.Checked
+        TexData(5) = cbTexAdditiveBlend.Checked
         TexData(6) = tbTexSpeed.Text
         TexData(7) = tbTexFileName.Text
 

@@ -44,7 +44,7 @@ Partial Class txmbCreator
         Me.tbLevelNumber = New System.Windows.Forms.TextBox()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.ComboBox1 = New System.Windows.Forms.ComboBox()
-        Me.CheckBox2 = New System.Windows.Forms.CheckBox()
+        Me.cbCreateTxmb = New System.Windows.Forms.CheckBox()
         Me.CheckBox1 = New System.Windows.Forms.CheckBox()
         Me.btSearch = New System.Windows.Forms.Button()
         Me.GroupBox4 = New System.Windows.Forms.GroupBox()
@@ -191,7 +191,7 @@ Partial Class txmbCreator
         Me.GroupBox3.Controls.Add(Me.tbLevelNumber)
         Me.GroupBox3.Controls.Add(Me.Label1)
         Me.GroupBox3.Controls.Add(Me.ComboBox1)
-        Me.GroupBox3.Controls.Add(Me.CheckBox2)
+        Me.GroupBox3.Controls.Add(Me.cbCreateTxmb)
         Me.GroupBox3.Controls.Add(Me.CheckBox1)
         Me.GroupBox3.Location = New System.Drawing.Point(12, 217)
         Me.GroupBox3.Name = "GroupBox3"
@@ -301,18 +301,18 @@ Partial Class txmbCreator
         Me.ComboBox1.Size = New System.Drawing.Size(201, 21)
         Me.ComboBox1.TabIndex = 2
         '
-        'CheckBox2
+        'cbCreateTxmb
         '
-        Me.CheckBox2.AutoSize = True
-        Me.CheckBox2.Checked = True
-        Me.CheckBox2.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.CheckBox2.Location = New System.Drawing.Point(106, 19)
-        Me.CheckBox2.Name = "CheckBox2"
-        Me.CheckBox2.Size = New System.Drawing.Size(89, 17)
-        Me.CheckBox2.TabIndex = 0
-        Me.CheckBox2.TabStop = False
-        Me.CheckBox2.Text = "create TXMB"
-        Me.CheckBox2.UseVisualStyleBackColor = True
+        Me.cbCreateTxmb.AutoSize = True
+        Me.cbCreateTxmb.Checked = True
+        Me.cbCreateTxmb.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.cbCreateTxmb.Location = New System.Drawing.Point(106, 19)
+        Me.cbCreateTxmb.Name = "cbCreateTxmb"
+        Me.cbCreateTxmb.Size = New System.Drawing.Size(89, 17)
+        Me.cbCreateTxmb.TabIndex = 0
+        Me.cbCreateTxmb.TabStop = False
+        Me.cbCreateTxmb.Text = "create TXMB"
+        Me.cbCreateTxmb.UseVisualStyleBackColor = True
         '
         'CheckBox1
         '
@@ -546,7 +546,7 @@ Partial Class txmbCreator
     Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
     Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
     Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox
-    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents cbCreateTxmb As System.Windows.Forms.CheckBox
     Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
     Friend WithEvents btSearch As System.Windows.Forms.Button

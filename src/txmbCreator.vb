@@ -174,7 +174,7 @@ Public Class txmbCreator
         xsi2.Close()
 
         'end process if the option to create TXMBs is unchecked
-        If CheckBox2.Checked = False Or CheckBox2.Enabled = False Then
+        If cbCreateTxmb.Checked = False Or cbCreateTxmb.Enabled = False Then
             Exit Sub
         End If
 

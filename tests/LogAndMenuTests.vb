@@ -60,7 +60,7 @@ Public Class LogAndMenuTests
                 main.ShowLogToolStripMenuItem.PerformClick()
                 main.TemporaryDataFolderToolStripMenuItem.PerformClick()
                 main.HelpToolStripMenuItem.PerformClick()
-                main.ToolStripMenuItem1.PerformClick()
+                main.CreditsToolStripMenuItem.PerformClick()
             End Sub)
         Dim opened = Calls(4).Select(Function(c) c.Split("|"c)(0) & " " & c.Split("|"c)(2))
         Dim expected = {"explorer.exe " & AE & "\GameDataFolder", "explorer.exe " & AppLocation & "\TemporaryData",
@@ -75,7 +75,7 @@ Public Class LogAndMenuTests
         WriteSettings()
         Run(Sub()
                 Dim main = Start()
-                Click(main.Button7)
+                Click(main.btXmlEditor)
                 Assert.True(Forms.xmlEditor.Visible)
                 Assert.Equal("XML editor", Forms.xmlEditor.Text)
 
@@ -87,7 +87,7 @@ Public Class LogAndMenuTests
                 editor.CommentOutToolStripMenuItem.PerformClick()
                 Assert.Equal("#var int a = 0;" & vbLf & "#a = 1;", editor.RichTextBox1.Text)
                 editor.RichTextBox1.SelectAll()
-                editor.CToolStripMenuItem.PerformClick()
+                editor.UncommentToolStripMenuItem.PerformClick()
                 Assert.Equal("var int a = 0;" & vbLf & "a = 1;", editor.RichTextBox1.Text)
 
                 ' A snippet goes in while the clipboard holds no text.
