@@ -452,8 +452,8 @@ Partial Public Class Form1
             Try
 
                 Dim mergeArgument As String = ""
-                For Each col In onccAnimMerge.dgvTex.Rows
-                    mergeArgument = mergeArgument & Chr(34) & col.Cells(0).Value & Chr(34) & " "
+                For Each row In onccAnimMerge.dgvTex.Rows
+                    mergeArgument = mergeArgument & Chr(34) & row.Cells(0).Value & Chr(34) & " "
                 Next
 
                 ' This drops the trailing space. With an empty grid the string is empty, Left gets
@@ -518,22 +518,22 @@ Partial Public Class Form1
                     Dim newScene As XmlNode
                     Dim newScene2 As XmlNode
 
-                    Dim XMLdoka1 = CreateObject("Microsoft.XMLDOM")
+                    Dim XMLdaeMT = CreateObject("Microsoft.XMLDOM")
                     ' The string "False" converts to Boolean False, so Load is synchronous and the
                     ' count below sees the whole document.
-                    XMLdoka1.Async = "False"
-                    XMLdoka1.resolveExternals = False
-                    XMLdoka1.Load(daeMT)
+                    XMLdaeMT.Async = "False"
+                    XMLdaeMT.resolveExternals = False
+                    XMLdaeMT.Load(daeMT)
 
                     ' This counts library_images directly under the root element, one at most.
-                    Dim NumImageMT As Integer = XMLdoka1.selectNodes("COLLADA/library_images").length '0 or 1
+                    Dim NumImageMT As Integer = XMLdaeMT.selectNodes("COLLADA/library_images").length '0 or 1
 
-                    Dim XMLdoka2 = CreateObject("Microsoft.XMLDOM")
-                    XMLdoka2.Async = "False"
-                    XMLdoka2.resolveExternals = False
-                    XMLdoka2.Load(daeAnim)
+                    Dim XMLdaeAnim = CreateObject("Microsoft.XMLDOM")
+                    XMLdaeAnim.Async = "False"
+                    XMLdaeAnim.resolveExternals = False
+                    XMLdaeAnim.Load(daeAnim)
 
-                    Dim NumImageAnim As Integer = XMLdoka2.selectNodes("COLLADA/library_images").length '0 or 1
+                    Dim NumImageAnim As Integer = XMLdaeAnim.selectNodes("COLLADA/library_images").length '0 or 1
 
                     ' Textures are grafted only when the model dae has no library_images and the
                     ' body dae has one. Otherwise the model file and the temporary folder are left
@@ -658,19 +658,19 @@ Partial Public Class Form1
                     Dim newScene As XmlNode
                     Dim newScene2 As XmlNode
 
-                    Dim XMLdoka1 = CreateObject("Microsoft.XMLDOM")
-                    XMLdoka1.Async = "False"
-                    XMLdoka1.resolveExternals = False
-                    XMLdoka1.Load(daeMT)
+                    Dim XMLdaeMT = CreateObject("Microsoft.XMLDOM")
+                    XMLdaeMT.Async = "False"
+                    XMLdaeMT.resolveExternals = False
+                    XMLdaeMT.Load(daeMT)
 
-                    Dim NumImageMT As Integer = XMLdoka1.selectNodes("COLLADA/library_images").length '0 or 1
+                    Dim NumImageMT As Integer = XMLdaeMT.selectNodes("COLLADA/library_images").length '0 or 1
 
-                    Dim XMLdoka2 = CreateObject("Microsoft.XMLDOM")
-                    XMLdoka2.Async = "False"
-                    XMLdoka2.resolveExternals = False
-                    XMLdoka2.Load(daeAnim)
+                    Dim XMLdaeAnim = CreateObject("Microsoft.XMLDOM")
+                    XMLdaeAnim.Async = "False"
+                    XMLdaeAnim.resolveExternals = False
+                    XMLdaeAnim.Load(daeAnim)
 
-                    Dim NumImageAnim As Integer = XMLdoka2.selectNodes("COLLADA/library_images").length '0 or 1
+                    Dim NumImageAnim As Integer = XMLdaeAnim.selectNodes("COLLADA/library_images").length '0 or 1
 
                     If NumImageMT = 0 And NumImageAnim = 1 Then
                         imgAnim = xDocAnim.DocumentElement.GetElementsByTagName("library_images")(0)
@@ -792,14 +792,14 @@ Partial Public Class Form1
 
                 ' This is the same folder the copy above targets. It is computed even when nothing
                 ' was copied.
-                Dim PluginFolder333 As String = gdf & "\" & (New System.IO.DirectoryInfo(tbFiles.Lines(0))).Name
+                Dim PackedPluginFolder As String = gdf & "\" & (New System.IO.DirectoryInfo(tbFiles.Lines(0))).Name
                 If ComboBoxTypes.SelectedItem = "ONI" Then
                     If CheckBoxTestPlugin.Checked = True Then
                         Try
                             Dim openProcess As Process
                             ' This packs the plugin folder into a .dat file next to it, named
                             ' after the folder.
-                            openProcess = System.Diagnostics.Process.Start(OSpath, "-import:nosep " & Chr(34) & PluginFolder333 & Chr(34) & " " & Chr(34) & PluginFolder333 & ".dat" & Chr(34))
+                            openProcess = System.Diagnostics.Process.Start(OSpath, "-import:nosep " & Chr(34) & PackedPluginFolder & Chr(34) & " " & Chr(34) & PackedPluginFolder & ".dat" & Chr(34))
                             ' The game is launched below, so the import must finish writing the
                             ' .dat first.
                             openProcess.WaitForExit()

@@ -55,7 +55,7 @@ Partial Public Class Form1
         Dim bONCCPos As Integer = -1
         Dim bONCCPos2 As Integer = -1
         Dim bTRBSPos As Integer = -1
-        Dim bTRBBPos2 As Integer = -1
+        Dim bTRBSPos2 As Integer = -1
 
         ' Starts at -1 so that after the increment it equals the index into tbFiles.Lines. Blank
         ' lines are counted too, so every *Pos value indexes tbFiles.Lines directly.
@@ -132,7 +132,7 @@ Partial Public Class Form1
                     bTRBSPos = bFilesCount
                 End If
                 If Strings.Left(System.IO.Path.GetFileName(bFile), 4) = "TRBS" And System.IO.Path.GetExtension(bFile) = ".xml" Then
-                    bTRBBPos2 = bFilesCount
+                    bTRBSPos2 = bFilesCount
                 End If
                 If Strings.Left(System.IO.Path.GetFileName(bFile), 4) = "TRAM" And System.IO.Path.GetExtension(bFile) = ".oni" Then
                     bTRAMPos = bFilesCount

@@ -67,11 +67,11 @@ Partial Public Class Form1
         xmldoc.Load(settingFilePath)
 
         Dim nodes As Object = xmldoc.selectNodes("settings/AE")
-        Dim AeList = nodes.item(0).text
+        Dim savedAE = nodes.item(0).text
 
-        If IO.Directory.Exists(AeList) Then
-            AEpath = AeList
-            gdf = AeList & "\GameDataFolder"
+        If IO.Directory.Exists(savedAE) Then
+            AEpath = savedAE
+            gdf = savedAE & "\GameDataFolder"
             cbFoundAE.Checked = True
             OutputFolderRoot = AEpath & "\Tools\OutputFolder"
             If Not IO.Directory.Exists(OutputFolderRoot & "\") Then IO.Directory.CreateDirectory(OutputFolderRoot)
@@ -167,7 +167,7 @@ Partial Public Class Form1
         basicData.TopMost = True
         ' The author name defaults to the Windows user name.
         basicData.tbAuthorName.Text = Environment.UserName
-        basicData.tbAePath.Text = GetAE2()
+        basicData.tbAePath.Text = GetInstallLocation()
         ' The search steps run in order and each runs only while the path is still empty, so the
         ' first location found wins.
         If basicData.tbAePath.Text = "" Then
@@ -176,8 +176,8 @@ Partial Public Class Form1
                 ' next step.
                 Dim lnkf As String = My.Computer.FileSystem.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.CommonStartMenu), Microsoft.VisualBasic.FileIO.SearchOption.SearchAllSubDirectories, "Oni.lnk")(0)
                 If IO.File.Exists(lnkf) Then
-                    Dim WSHEnvorironment As New IWshRuntimeLibrary.WshShell
-                    Dim lnk As IWshRuntimeLibrary.WshShortcut = DirectCast(WSHEnvorironment.CreateShortcut(lnkf), IWshRuntimeLibrary.WshShortcut)
+                    Dim WshShell As New IWshRuntimeLibrary.WshShell
+                    Dim lnk As IWshRuntimeLibrary.WshShortcut = DirectCast(WshShell.CreateShortcut(lnkf), IWshRuntimeLibrary.WshShortcut)
                     ' The AE folder is expected beside the shortcut target, e.g. a target of
                     ' C:\Oni\Oni.exe gives C:\Oni\AE\.
                     If IO.Directory.Exists(IO.Path.GetDirectoryName(lnk.TargetPath) & "\AE\") Then
@@ -192,8 +192,8 @@ Partial Public Class Form1
                 ' Same search, but in the current user's Start Menu instead of the all-users one.
                 Dim lnkf As String = My.Computer.FileSystem.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.StartMenu), Microsoft.VisualBasic.FileIO.SearchOption.SearchAllSubDirectories, "Oni.lnk")(0)
                 If IO.File.Exists(lnkf) Then
-                    Dim WSHEnvorironment As New IWshRuntimeLibrary.WshShell
-                    Dim lnk As IWshRuntimeLibrary.WshShortcut = DirectCast(WSHEnvorironment.CreateShortcut(lnkf), IWshRuntimeLibrary.WshShortcut)
+                    Dim WshShell As New IWshRuntimeLibrary.WshShell
+                    Dim lnk As IWshRuntimeLibrary.WshShortcut = DirectCast(WshShell.CreateShortcut(lnkf), IWshRuntimeLibrary.WshShortcut)
                     If IO.Directory.Exists(IO.Path.GetDirectoryName(lnk.TargetPath) & "\AE\") Then
                         basicData.tbAePath.Text = IO.Path.GetDirectoryName(lnk.TargetPath) & "\AE\"
                     End If

@@ -71,20 +71,20 @@ Partial Public Class Form1
         Return setExists
     End Function
 
-    Private Function GetAE2()
+    Private Function GetInstallLocation()
         Dim AE As String = ""
         Dim WshShell As Object
-        Dim RegOst As Integer
+        Dim RegType As Integer
         WshShell = VB.CreateObject("WScript.Shell")
         ' Any processor identifier containing "64" picks the 64-bit registry view, and any other
         ' picks the 32-bit one.
         If InStr(WshShell.RegRead("HKLM\HARDWARE\DESCRIPTION\System\CentralProcessor\0\Identifier"), "64") > 0 Then
-            RegOst = 64 '64bit 
+            RegType = 64 '64bit 
         Else
-            RegOst = 32 '32bit 
+            RegType = 32 '32bit 
         End If
         Try
-            AE = ReadRegStr(-2147483646, "SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\{B67333BB-1CF9-4EFD-A40B-E25B5CB4C8A7}}_is1", "InstallLocation", RegOst)
+            AE = ReadRegStr(-2147483646, "SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\{B67333BB-1CF9-4EFD-A40B-E25B5CB4C8A7}}_is1", "InstallLocation", RegType)
         Catch
 
         End Try
@@ -95,29 +95,29 @@ Partial Public Class Form1
     Private Function GetAE()
 
         Dim WshShell As Object
-        Dim RegOst As Integer
+        Dim RegType As Integer
         Dim AE As String
         WshShell = VB.CreateObject("WScript.Shell")
         If InStr(WshShell.RegRead("HKLM\HARDWARE\DESCRIPTION\System\CentralProcessor\0\Identifier"), "64") > 0 Then
-            RegOst = 64 '64bit 
+            RegType = 64 '64bit 
         Else
-            RegOst = 32 '32bit 
+            RegType = 32 '32bit 
         End If
 
         ' The input box is only shown when the registry read throws.
         Try
-            AE = ReadRegStr(-2147483646, "SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\{B67333BB-1CF9-4EFD-A40B-E25B5CB4C8A7}}_is1", "InstallLocation", RegOst)
+            AE = ReadRegStr(-2147483646, "SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\{B67333BB-1CF9-4EFD-A40B-E25B5CB4C8A7}}_is1", "InstallLocation", RegType)
         Catch
-            Dim AE2 As String = InputBox("AE wasn't found in the registry. Please copy the path into the input field." & vbNewLine & vbNewLine & _
+            Dim enteredAE As String = InputBox("AE wasn't found in the registry. Please copy the path into the input field." & vbNewLine & vbNewLine & _
                               "It should something look like this:" & vbNewLine & _
                               "C:\Oni\AE", _
                               "Path to Aniversary Edition", "")
 
-            If Directory.Exists(AE2) Then
-                If LCase(Path.GetFileName(AE2)) = "ae" Then
+            If Directory.Exists(enteredAE) Then
+                If LCase(Path.GetFileName(enteredAE)) = "ae" Then
 
-                    AEpath = AE2
-                    gdf = AE2 & "\GameDataFolder"
+                    AEpath = enteredAE
+                    gdf = enteredAE & "\GameDataFolder"
                     cbFoundAE.Checked = True
 
                     ' The output folder always lives under the AE folder's Tools directory.
@@ -135,7 +135,7 @@ Partial Public Class Form1
                     OutputFile.WriteLine("<?xml version=""1.0"" encoding=""utf-16""?>")
                     OutputFile.WriteLine("<settings>")
                     OutputFile.WriteLine("  <Author></Author>")
-                    OutputFile.WriteLine("  <AE>" & System.Security.SecurityElement.Escape(AE2) & "</AE>")
+                    OutputFile.WriteLine("  <AE>" & System.Security.SecurityElement.Escape(enteredAE) & "</AE>")
                     OutputFile.WriteLine("  <AutomaticCleanup>-1</AutomaticCleanup>")
                     OutputFile.WriteLine("  <RepairCharacterTextures>-1</RepairCharacterTextures>")
                     OutputFile.WriteLine("  <CreatePlugin>-1</CreatePlugin>")

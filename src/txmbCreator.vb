@@ -142,36 +142,36 @@ Public Class txmbCreator
         b.Dispose()
 
         Dim xmlBuilder As String = ""
-        Dim xsi = CreateObject("Scripting.FileSystemObject")
+        Dim fso = CreateObject("Scripting.FileSystemObject")
         ' Mode 2 opens the file for writing and replaces any earlier contents. True creates the
         ' file if it is missing, and -1 writes Unicode, as declared.
-        Dim xsi2 = xsi.OpenTextFile(tgt & "\" & tbTxmb.Text & ".xml", 2, True, -1)
-        xsi2.WriteLine("<?xml version=""1.0"" encoding=""utf-16""?>")
-        xsi2.WriteLine("<Oni>")
-        xsi2.WriteLine("  <TXMB id=""0"">")
+        Dim OutputFile = fso.OpenTextFile(tgt & "\" & tbTxmb.Text & ".xml", 2, True, -1)
+        OutputFile.WriteLine("<?xml version=""1.0"" encoding=""utf-16""?>")
+        OutputFile.WriteLine("<Oni>")
+        OutputFile.WriteLine("  <TXMB id=""0"">")
         If rb640.Checked Then
-            xsi2.WriteLine("         <Width>640</Width>")
+            OutputFile.WriteLine("         <Width>640</Width>")
         ElseIf rb1024.Checked Then
-            xsi2.WriteLine("         <Width>1024</Width>")
+            OutputFile.WriteLine("         <Width>1024</Width>")
         Else
-            xsi2.writeLine("         <Width>" & w & "</Width>")
+            OutputFile.writeLine("         <Width>" & w & "</Width>")
         End If
         If rb640.Checked Then
-            xsi2.WriteLine("         <Height>480</Height>")
+            OutputFile.WriteLine("         <Height>480</Height>")
         ElseIf rb1024.Checked Then
-            xsi2.WriteLine("         <Height>768</Height>")
+            OutputFile.WriteLine("         <Height>768</Height>")
         Else
-            xsi2.writeLine("         <Height>" & h & "</Height>")
+            OutputFile.writeLine("         <Height>" & h & "</Height>")
         End If
 
-        xsi2.WriteLine("         <Textures>")
+        OutputFile.WriteLine("         <Textures>")
         For i = 0 To imgPart - 1
-            xsi2.WriteLine("                <Link>" & tbTxmp.Text & "_" & i & "</Link>")
+            OutputFile.WriteLine("                <Link>" & tbTxmp.Text & "_" & i & "</Link>")
         Next i
-        xsi2.WriteLine("       </Textures>")
-        xsi2.WriteLine("  </TXMB>")
-        xsi2.WriteLine("</Oni>")
-        xsi2.Close()
+        OutputFile.WriteLine("       </Textures>")
+        OutputFile.WriteLine("  </TXMB>")
+        OutputFile.WriteLine("</Oni>")
+        OutputFile.Close()
 
         'end process if the option to create TXMBs is unchecked
         If cbCreateTxmb.Checked = False Or cbCreateTxmb.Enabled = False Then
