@@ -5,7 +5,7 @@ Public Class BslScriptEditor
         Dim Line As Integer = RichTextBox1.GetLineFromCharIndex(Pos)
         Dim FirstCharAtLine = RichTextBox1.GetFirstCharIndexFromLine(Line)
         Dim PosAtLine = Pos - FirstCharAtLine
-        PosToolStripStatusLabel.Text = RichTextBox1.SelectionStart - FirstCharAtLine
+        PosToolStripStatusLabel.Text = PosAtLine
         LineToolStripStatusLabel.Text = Line
     End Sub
 
@@ -43,7 +43,6 @@ Public Class BslScriptEditor
     End Sub
 
     Private Sub CToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles UncommentToolStripMenuItem.Click
-        Dim sel As String = RichTextBox1.SelectedText
         Try
             ' Removes every "#" in the selection, not just those at line starts: "#a # b" becomes
             ' "a  b".
@@ -89,11 +88,6 @@ Public Class BslScriptEditor
     End Sub
 
     Private Sub FuncToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FuncToolStripMenuItem.Click
-        Dim Pos As Integer = RichTextBox1.SelectionStart
-        Dim Line As Integer = RichTextBox1.GetLineFromCharIndex(Pos)
-        Dim FirstCharAtLine = RichTextBox1.GetFirstCharIndexFromLine(Line)
-        Dim PosAtLine = Pos - FirstCharAtLine
-
         Dim safepaste As String = My.Computer.Clipboard.GetText
         My.Computer.Clipboard.SetText("func void name ()" & vbCrLf & "{" & vbCrLf & vbTab & vbCrLf & "}" & vbCrLf & vbCrLf)
         Me.RichTextBox1.Paste()

@@ -64,12 +64,11 @@ Partial Public Class Form1
         If combo = "" And strSufExt(0) = "" Then
             If ComboBoxTypes.SelectedItem = "XML" Then
                 Try
-                    Dim filePath As String = OSpath
                     ' recursiveXmlExport is appended right after the closing quote, so a non-empty
                     ' value needs its own leading space.
                     Dim argument As String = "-extract:xml " & Chr(34) & tbFiles.Lines(0) & Chr(34) & recursiveXmlExport & " " & Chr(34) & tbFiles.Lines(0) & "\*.oni" & Chr(34)
-                    Dim dirPath As String = Path.GetDirectoryName(filePath)
-                    GetProcessText(filePath, argument, dirPath)
+                    Dim dirPath As String = Path.GetDirectoryName(OSpath)
+                    GetProcessText(OSpath, argument, dirPath)
                 Catch
                     MessageBox.Show("Could not start processError")
                 End Try
@@ -138,10 +137,9 @@ Partial Public Class Form1
         If combo = "" And strSufExt(0) = ".oni" Then
             If ComboBoxTypes.SelectedItem = "XML" Then
                 Try
-                    Dim filePath As String = OSpath
                     Dim argument As String = "-extract:xml " & Chr(34) & OutputFolderRoot & Chr(34) & recursiveXmlExport & " " & Chr(34) & strPath(0) & Chr(34)
-                    Dim dirPath As String = Path.GetDirectoryName(filePath)
-                    GetProcessText(filePath, argument, dirPath)
+                    Dim dirPath As String = Path.GetDirectoryName(OSpath)
+                    GetProcessText(OSpath, argument, dirPath)
                 Catch
                     MessageBox.Show("Could not start processError")
                 End Try
@@ -279,26 +277,26 @@ Partial Public Class Form1
                     End If
 
 
-                    Dim argument2 As String
+                    Dim formatArgument As String
                     ' The first checked radio wins. If none is checked, no format flag is passed.
                     Select Case True
                         Case radioTexBGR32.Checked
-                            argument2 = "-format:bgr "
+                            formatArgument = "-format:bgr "
                         Case radioTexARGB32.Checked
-                            argument2 = "-format:rgba "
+                            formatArgument = "-format:rgba "
                         Case radioTexBGR555.Checked
-                            argument2 = "-format:bgr555 "
+                            formatArgument = "-format:bgr555 "
                         Case radioTexBGRA5551.Checked
-                            argument2 = "-format:bgra5551 "
+                            formatArgument = "-format:bgra5551 "
                         Case radioTexBGRA4444.Checked
-                            argument2 = "-format:bgra4444 "
+                            formatArgument = "-format:bgra4444 "
                         Case radioDXT1.Checked
-                            argument2 = "-format:dxt1 "
+                            formatArgument = "-format:dxt1 "
 
 
                     End Select
 
-                    argument = argument & argument2
+                    argument = argument & formatArgument
 
                     ' The env map name is passed unquoted, so it must be a single token without
                     ' spaces.
@@ -341,9 +339,7 @@ Partial Public Class Form1
 
             ' For the FileSystemObject, mode 2 opens for writing and replaces existing content,
             ' True creates a missing file, and format -1 writes Unicode, as declared below.
-            Dim f1 = fso.OpenTextFile(FilePath, 2, True, -1)
-
-            Dim f = f1
+            Dim f = fso.OpenTextFile(FilePath, 2, True, -1)
 
             Dim argExtra As String = ""
 

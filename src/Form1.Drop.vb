@@ -184,10 +184,6 @@ Partial Public Class Form1
                 bList.Add(Path.GetFileNameWithoutExtension(tbFiles.Lines(i)))
             Next
 
-
-            ' Sort the string by Length of the string (Lambda). then sort an array by ThenBy x (Lambda)
-            Dim bSorted() As String = bList.OrderBy(Function(x) x.Length).ThenBy(Function(x) x).ToArray()
-
             Dim state As Boolean = True
             ' state stays True only if every path has the same length as the first. A text sort
             ' then matches frame order, e.g. "f08" before "f10". With unequal lengths "f10" would
@@ -262,9 +258,7 @@ Partial Public Class Form1
 
             onccAnimMerge.Show()
 
-            ' ---------------------------------------------------------
-            ' form1 step: Adds TRAM files to array
-            ' ---------------------------------------------------------
+            ' Adds TRAM files to array
 
             Dim bList As New List(Of String)
 
@@ -276,9 +270,7 @@ Partial Public Class Form1
                 End If
             Next
 
-            ' ---------------------------------------------------------
-            ' form1 step: Sort the string by Length of the string (Lambda). then sort an array by ThenBy x (Lambda)
-            ' ---------------------------------------------------------
+            ' Sort the string by Length of the string (Lambda). then sort an array by ThenBy x (Lambda)
 
 
             Dim bSorted() As String = bList.OrderBy(Function(x) x.Length).ThenBy(Function(x) x).ToArray()
@@ -476,9 +468,7 @@ Partial Public Class Form1
 
         If InStr(strfile, "level") = 1 Then 'if the name of the dropped folder has the first 5 characters = "level" following code executes
 
-            Dim bItemsInCombo As Integer = ComboBoxTypes.Items.Count
-
-            If Not bItemsInCombo = 0 Then
+            If Not ComboBoxTypes.Items.Count = 0 Then
 
                 ' The loop bound is evaluated once, so removing index 0 Count times empties the
                 ' list.

@@ -59,7 +59,7 @@ Partial Public Class Form1
             x.Load(OniSplitLogFileLocation)
             ' A loaded file with no ConversionLog root gets one, so the indexed lookup below finds
             ' an element to add to.
-            If CInt(x.selectNodes("ConversionLog").length) = 0 Then
+            If x.selectNodes("ConversionLog").length = 0 Then
                 Dim nodeElm
 
                 nodeElm = x.createElement("ConversionLog")

@@ -26,7 +26,7 @@ Partial Public Class Form1
         Catch ex As Exception
         End Try
 
-        AppLocation = Application.StartupPath.ToString
+        AppLocation = Application.StartupPath
         textureMaker.dgvTex.Columns(0).SortMode = DataGridViewColumnSortMode.NotSortable
         Dim tt As New ToolTip()
         tt.ShowAlways = True
@@ -177,7 +177,7 @@ Partial Public Class Form1
                 Dim lnkf As String = My.Computer.FileSystem.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.CommonStartMenu), Microsoft.VisualBasic.FileIO.SearchOption.SearchAllSubDirectories, "Oni.lnk")(0)
                 If IO.File.Exists(lnkf) Then
                     Dim WshShell As New IWshRuntimeLibrary.WshShell
-                    Dim lnk As IWshRuntimeLibrary.WshShortcut = DirectCast(WshShell.CreateShortcut(lnkf), IWshRuntimeLibrary.WshShortcut)
+                    Dim lnk As IWshRuntimeLibrary.WshShortcut = WshShell.CreateShortcut(lnkf)
                     ' The AE folder is expected beside the shortcut target, e.g. a target of
                     ' C:\Oni\Oni.exe gives C:\Oni\AE\.
                     If IO.Directory.Exists(IO.Path.GetDirectoryName(lnk.TargetPath) & "\AE\") Then
@@ -193,7 +193,7 @@ Partial Public Class Form1
                 Dim lnkf As String = My.Computer.FileSystem.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.StartMenu), Microsoft.VisualBasic.FileIO.SearchOption.SearchAllSubDirectories, "Oni.lnk")(0)
                 If IO.File.Exists(lnkf) Then
                     Dim WshShell As New IWshRuntimeLibrary.WshShell
-                    Dim lnk As IWshRuntimeLibrary.WshShortcut = DirectCast(WshShell.CreateShortcut(lnkf), IWshRuntimeLibrary.WshShortcut)
+                    Dim lnk As IWshRuntimeLibrary.WshShortcut = WshShell.CreateShortcut(lnkf)
                     If IO.Directory.Exists(IO.Path.GetDirectoryName(lnk.TargetPath) & "\AE\") Then
                         basicData.tbAePath.Text = IO.Path.GetDirectoryName(lnk.TargetPath) & "\AE\"
                     End If

@@ -249,8 +249,8 @@ Partial Public Class Form1
 
         ' A copy next to this program takes precedence over the one in AE\Tools. This needs AEpath
         ' to be set first for the second check to work.
-        If File.Exists(Application.StartupPath.ToString & "\OniSplit.exe") Then
-            OSpath = Application.StartupPath.ToString & "\OniSplit.exe"
+        If File.Exists(Application.StartupPath & "\OniSplit.exe") Then
+            OSpath = Application.StartupPath & "\OniSplit.exe"
             LabelOniSplitVersion.Text = "v" & fso.GetFileVersion(OSpath)
             cbFoundOniSplit.Checked = True
 

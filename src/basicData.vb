@@ -27,7 +27,7 @@ Public Class basicData
     End Sub
 
     Private Sub tbAePath_DragDrop(sender As Object, e As DragEventArgs) Handles tbAePath.DragDrop
-        Dim s() As String = CType(e.Data.GetData(DataFormats.FileDrop), String())
+        Dim s() As String = e.Data.GetData(DataFormats.FileDrop)
         ' Drops without file data give Nothing; only the first dropped path is used.
         If s Is Nothing OrElse s.Length = 0 Then Return
         tbAePath.ResetText()

@@ -109,7 +109,8 @@ Public Class textureMaker
         Get
             'disables close button
             Dim p As CreateParams = MyBase.CreateParams
-            p.ClassStyle = p.ClassStyle Or &H200
+            Const CS_NOCLOSE As Integer = &H200
+            p.ClassStyle = p.ClassStyle Or CS_NOCLOSE
             Return p
         End Get
     End Property

@@ -141,7 +141,6 @@ Public Class txmbCreator
         Next yy
         b.Dispose()
 
-        Dim xmlBuilder As String = ""
         Dim fso = CreateObject("Scripting.FileSystemObject")
         ' Mode 2 opens the file for writing and replaces any earlier contents. True creates the
         ' file if it is missing, and -1 writes Unicode, as declared.
