@@ -42,7 +42,7 @@ Public Class BslScriptEditor
         Next
     End Sub
 
-    Private Sub CToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles UncommentToolStripMenuItem.Click
+    Private Sub UncommentToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles UncommentToolStripMenuItem.Click
         Try
             ' Removes every "#" in the selection, not just those at line starts: "#a # b" becomes
             ' "a  b".

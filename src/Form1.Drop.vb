@@ -188,13 +188,13 @@ Partial Public Class Form1
             ' state stays True only if every path has the same length as the first. A text sort
             ' then matches frame order, e.g. "f08" before "f10". With unequal lengths "f10" would
             ' sort before "f9", so the input order is kept instead.
-            Dim currentList As Integer = Len(tbFiles.Lines(0))
+            Dim firstLength As Integer = Len(tbFiles.Lines(0))
 
 
 
 
             For i As Integer = 0 To tbFiles.Lines.Count - 2
-                If currentList = Len(tbFiles.Lines(i)) Then
+                If firstLength = Len(tbFiles.Lines(i)) Then
                 Else
                     state = False
                 End If

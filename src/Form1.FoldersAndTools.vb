@@ -153,11 +153,11 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Button9_Click(sender As Object, e As EventArgs) Handles btTxmbCreator.Click
+    Private Sub btTxmbCreator_Click(sender As Object, e As EventArgs) Handles btTxmbCreator.Click
         txmbCreator.Show()
     End Sub
 
-    Private Sub Button7_Click(sender As Object, e As EventArgs) Handles btXmlEditor.Click
+    Private Sub btXmlEditor_Click(sender As Object, e As EventArgs) Handles btXmlEditor.Click
         xmlEditor.Show()
     End Sub
 

@@ -280,7 +280,7 @@ Partial Public Class Form1
     Private Sub Button5_Click(sender As Object, e As EventArgs)
 
     End Sub
-    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles CreditsToolStripMenuItem.Click
+    Private Sub CreditsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CreditsToolStripMenuItem.Click
         MsgBox("Thanks goes to:" & vbCrLf &
                "- HelperOne for helping me with the TXMP naming code" & vbCrLf &
                "- HelperTwo for troubleshooting tool installation via AEI and recieving online package information.", 0, "SampleUser")
