@@ -22,7 +22,7 @@ Partial Public Class Form1
         ' The extension check ignores case. Other file types are skipped without a message.
         If LCase(Path.GetExtension(inputPath)) = ".tga" Or LCase(Path.GetExtension(inputPath)) = ".jpg" Or LCase(Path.GetExtension(inputPath)) = ".png" Or LCase(Path.GetExtension(inputPath)) = ".dds" Then
             Try
-                ' Imgvc.exe -create:txmp OutputFolderRoot quality=... -gemipmaps PathToFile Tga,png+alpha,dds,bmp
+                ' OniSplit.exe -create:txmp OutputFolderRoot quality=... -gemipmaps PathToFile Tga,png+alpha,dds,bmp
                 Dim tlist As String = "-gemipmaps" & " " & "-nouwrap -novwrap" & " " & "-format:bgr"
                 ' Both paths are wrapped in quotes so that spaces in them survive as single
                 ' arguments.
