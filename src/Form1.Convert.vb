@@ -758,8 +758,8 @@ Partial Public Class Form1
                 End If
             Else
                 ' Name is the last path component; for example, C:\mods\pack gives pack.
-                Dim obj As New System.IO.DirectoryInfo(tbFiles.Lines(0))
-                Dim selectedName As String = obj.Name
+                Dim inputDir As New System.IO.DirectoryInfo(tbFiles.Lines(0))
+                Dim selectedName As String = inputDir.Name
 
                 If CheckBoxTestPlugin.Checked <> True Then
                     System.Diagnostics.Process.Start("explorer.exe", Chr(34) & tbFiles.Lines(0) & Chr(34))

@@ -215,7 +215,7 @@ Partial Public Class Form1
 
 #End Region
 
-            textureMaker.tbTexFileName.Text = retreiveFirstSubstring(bList)
+            textureMaker.tbTexFileName.Text = retrieveFirstSubstring(bList)
             ComboBoxTypes.Items.Add("ONI")
             ComboBoxTypes.SelectedIndex = 0
 
@@ -411,29 +411,29 @@ Partial Public Class Form1
     ''' a combination (AnalyzeCombo), otherwise the first file's conversions are offered.
     ''' </summary>
     Private Sub Form1_DragDrop(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles Me.DragDrop, tbFiles.DragDrop
-        Dim dragedFiles() As String = e.Data.GetData(DataFormats.FileDrop)
+        Dim draggedFiles() As String = e.Data.GetData(DataFormats.FileDrop)
 
         ComboBoxTypes.Items.Clear()
         combo = ""
 
-        If Directory.Exists(dragedFiles(0)) Then
-            AnalyzeFolder(dragedFiles(0))
+        If Directory.Exists(draggedFiles(0)) Then
+            AnalyzeFolder(draggedFiles(0))
             Exit Sub
         End If
 
         tbFiles.ResetText()
-        RealFilesCount = dragedFiles.Length
+        RealFilesCount = draggedFiles.Length
         ReDim Preserve strPath(RealFilesCount - 1)
         ReDim Preserve strName(RealFilesCount - 1)
         ReDim Preserve strPreExt(RealFilesCount - 1)
         ReDim Preserve strSufExt(RealFilesCount - 1)
         For i As Integer = 0 To RealFilesCount - 1
             ' Every line ends with a line break, so the last line of tbFiles is empty.
-            tbFiles.AppendText(dragedFiles(i) & vbNewLine)
-            strPath(i) = dragedFiles(i)
-            strName(i) = Path.GetFileName(dragedFiles(i))
-            strPreExt(i) = Path.GetFileNameWithoutExtension(dragedFiles(i))
-            strSufExt(i) = Path.GetExtension(dragedFiles(i))
+            tbFiles.AppendText(draggedFiles(i) & vbNewLine)
+            strPath(i) = draggedFiles(i)
+            strName(i) = Path.GetFileName(draggedFiles(i))
+            strPreExt(i) = Path.GetFileNameWithoutExtension(draggedFiles(i))
+            strSufExt(i) = Path.GetExtension(draggedFiles(i))
         Next
 
         If RealFilesCount > 1 Then AnalyzeCombo()

@@ -113,8 +113,8 @@ Partial Public Class Form1
     ''' level the output, clearing the other.
     ''' </summary>
     Private Sub tbLevel0_DragDrop(sender As Object, e As DragEventArgs) Handles tbLevel0.DragDrop, tbLevelX.DragDrop
-        Dim dragedFiles() As String = e.Data.GetData(DataFormats.FileDrop)
-        sender.Text = dragedFiles(0)
+        Dim draggedFiles() As String = e.Data.GetData(DataFormats.FileDrop)
+        sender.Text = draggedFiles(0)
         changeSettings(sender.Name, True)
         cbCopyToLevel0.Checked = sender Is tbLevel0
         cbCopyToLevelX.Checked = sender Is tbLevelX

@@ -54,19 +54,19 @@ Partial Public Class Form1
                 .Close()
             End With
         Else
-            Dim x = CreateObject("Microsoft.XMLDOM")
-            x.Async = "False"
-            x.Load(OniSplitLogFileLocation)
+            Dim logDom = CreateObject("Microsoft.XMLDOM")
+            logDom.Async = "False"
+            logDom.Load(OniSplitLogFileLocation)
             ' A loaded file with no ConversionLog root gets one, so the indexed lookup below finds
             ' an element to add to.
-            If x.selectNodes("ConversionLog").length = 0 Then
+            If logDom.selectNodes("ConversionLog").length = 0 Then
                 Dim nodeElm
 
-                nodeElm = x.createElement("ConversionLog")
-                x.appendChild(nodeElm)
-                Dim pNode = x.createProcessingInstruction("xml", "version='1.0'")
-                x.insertBefore(pNode, x.childNodes(0))
-                x.Save(OniSplitLogFileLocation)
+                nodeElm = logDom.createElement("ConversionLog")
+                logDom.appendChild(nodeElm)
+                Dim pNode = logDom.createProcessingInstruction("xml", "version='1.0'")
+                logDom.insertBefore(pNode, logDom.childNodes(0))
+                logDom.Save(OniSplitLogFileLocation)
             End If
             Dim DocXML As XDocument = XDocument.Load(OniSplitLogFileLocation)
             Dim culture As New CultureInfo("en-US")

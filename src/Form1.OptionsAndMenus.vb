@@ -10,13 +10,13 @@ Partial Public Class Form1
     End Sub
     Private Sub TextBoxEnvMap_DragDrop(sender As Object, e As DragEventArgs) Handles TextBoxEnvMap.DragDrop
         TextBoxEnvMap.ResetText()
-        Dim dragedFiles() As String
-        dragedFiles = e.Data.GetData(DataFormats.FileDrop)
+        Dim draggedFiles() As String
+        draggedFiles = e.Data.GetData(DataFormats.FileDrop)
 
         ' The box shows only the bare name, and the full path is kept in envMapPath.
-        TextBoxEnvMap.AppendText(IO.Path.GetFileNameWithoutExtension(dragedFiles(0)))
+        TextBoxEnvMap.AppendText(IO.Path.GetFileNameWithoutExtension(draggedFiles(0)))
 
-        envMapPath = dragedFiles(0)
+        envMapPath = draggedFiles(0)
     End Sub
     Public Sub createEnvMap(inputPath As String, hostTxmp As String)
         ' The extension check ignores case. Other file types are skipped without a message.
@@ -44,7 +44,7 @@ Partial Public Class Form1
     ''' character, then trimmed by findUnderscore. Example: "hero_01.tga" and "hero_02.tga" give
     ''' "hero_0", then "hero". One name gives "", and an empty list throws on myArray(0).
     ''' </summary>
-    Public Shared Function retreiveFirstSubstring(myArray As List(Of String)) As String
+    Public Shared Function retrieveFirstSubstring(myArray As List(Of String)) As String
         Dim substring As String = ""
         Dim stop_chars() As Char = New Char() {" "c, "."c, ","c, "-"c, "#"c}
 
@@ -298,11 +298,11 @@ Partial Public Class Form1
     End Sub
     Private Sub tbStandardOutput_DragDrop(sender As Object, e As DragEventArgs) Handles tbStandardOutput.DragDrop
         tbStandardOutput.ResetText()
-        Dim dragedFiles() As String = e.Data.GetData(DataFormats.FileDrop)
+        Dim draggedFiles() As String = e.Data.GetData(DataFormats.FileDrop)
 
         ' Only the first dropped path is used.
-        tbStandardOutput.AppendText(dragedFiles(0))
-        OutputFolderRoot = dragedFiles(0)
+        tbStandardOutput.AppendText(draggedFiles(0))
+        OutputFolderRoot = draggedFiles(0)
 
         ' sender.name is "tbStandardOutput", so the CustomizedStandardOutput branch runs and the
         ' True is not used.

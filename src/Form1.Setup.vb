@@ -218,16 +218,16 @@ Partial Public Class Form1
     ''' </summary>
     Private Function ReadRegStr(ByVal RootKey, ByVal Key, ByVal Value, ByVal RegType)
 
-        Dim i = VB.CreateObject("WbemScripting.SWbemNamedValueSet")
+        Dim context = VB.CreateObject("WbemScripting.SWbemNamedValueSet")
 
         ' __ProviderArchitecture selects the registry view: 64 reads the native hive even from a
         ' 32-bit process, and 32 reads the redirected one.
-        i.Add("__ProviderArchitecture", RegType)
+        context.Add("__ProviderArchitecture", RegType)
 
 
 
         Dim objLocator = VB.CreateObject("Wbemscripting.SWbemLocator")
-        Dim objServices = objLocator.ConnectServer("", "root\default", "", "", , , , i)
+        Dim objServices = objLocator.ConnectServer("", "root\default", "", "", , , , context)
 
         Dim objReg = objServices.Get("StdRegProv")
         Dim objMethod = objReg.Methods_("GetStringValue")
@@ -240,7 +240,7 @@ Partial Public Class Form1
         objInParam.sSubKeyName = Key
         objInParam.sValueName = Value
 
-        Dim objOutParams = objReg.ExecMethod_("GetStringValue", objInParam, , i)
+        Dim objOutParams = objReg.ExecMethod_("GetStringValue", objInParam, , context)
         ReadRegStr = objOutParams.sValue
     End Function
 

@@ -85,10 +85,9 @@ Public Class txmbCreator
         ' first and then columns, which fixes the order of the tile numbers.
         Dim cx As Integer = Math.Ceiling(w / 256) 'columns x
         Dim cy As Integer = Math.Ceiling(h / 256) 'columns y
-        Dim progessBarX As Integer = 0
-        Dim progessBarY As Integer = 0
-        Dim progessBarDimX As Integer = pbConversionStatus.Width
-        Dim progessBarDimY As Integer = (cx * cy)
+        Dim progressBarX As Integer = 0
+        Dim progressBarY As Integer = 0
+        Dim tileCount As Integer = (cx * cy)
         Dim progressBarCounter As Integer = 0
 
         'number of parts
@@ -119,15 +118,15 @@ Public Class txmbCreator
                 progressBarCounter += 1
                 ' The bar's fill grows in proportion to the finished tiles. With 6 tiles and a
                 ' 549-pixel bar, the first tile fills about 92 pixels.
-                progessBarX = pbConversionStatus.ClientRectangle.Width / progessBarDimY * progressBarCounter
-                progessBarY = pbConversionStatus.ClientRectangle.Height
+                progressBarX = pbConversionStatus.ClientRectangle.Width / tileCount * progressBarCounter
+                progressBarY = pbConversionStatus.ClientRectangle.Height
                 'this fills the first bar
                 'start drawing progress bar
                 Dim bmp As Bitmap
-                bmp = New Bitmap(pbConversionStatus.ClientRectangle.Width, progessBarY)
+                bmp = New Bitmap(pbConversionStatus.ClientRectangle.Width, progressBarY)
 
-                For y As Integer = 1 To progessBarY - 1
-                    For x As Integer = 1 To progessBarX - 1
+                For y As Integer = 1 To progressBarY - 1
+                    For x As Integer = 1 To progressBarX - 1
                         bmp.SetPixel(x, y, Color.Blue)
                     Next
                 Next
