@@ -84,7 +84,7 @@ Partial Public Class Form1
             RegType = 32 '32bit 
         End If
         Try
-            AE = ReadRegStr(-2147483646, "SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\{B67333BB-1CF9-4EFD-A40B-E25B5CB4C8A7}}_is1", "InstallLocation", RegType)
+            AE = ReadRegStr(Microsoft.Win32.RegistryHive.LocalMachine, "SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\{B67333BB-1CF9-4EFD-A40B-E25B5CB4C8A7}}_is1", "InstallLocation", RegType)
         Catch
 
         End Try
@@ -106,7 +106,7 @@ Partial Public Class Form1
 
         ' The input box is only shown when the registry read throws.
         Try
-            AE = ReadRegStr(-2147483646, "SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\{B67333BB-1CF9-4EFD-A40B-E25B5CB4C8A7}}_is1", "InstallLocation", RegType)
+            AE = ReadRegStr(Microsoft.Win32.RegistryHive.LocalMachine, "SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\{B67333BB-1CF9-4EFD-A40B-E25B5CB4C8A7}}_is1", "InstallLocation", RegType)
         Catch
             Dim enteredAE As String = InputBox("AE wasn't found in the registry. Please copy the path into the input field." & vbNewLine & vbNewLine & _
                               "It should something look like this:" & vbNewLine & _
@@ -234,8 +234,8 @@ Partial Public Class Form1
 
         Dim objInParam = objMethod.InParameters
 
-        ' RootKey is StdRegProv's numeric hive handle; -2147483646 (0x80000002) is
-        ' HKEY_LOCAL_MACHINE.
+        ' RootKey is StdRegProv's numeric hive handle, the value of a RegistryHive such as
+        ' LocalMachine (0x80000002, HKEY_LOCAL_MACHINE).
         objInParam.hDefKey = RootKey
         objInParam.sSubKeyName = Key
         objInParam.sValueName = Value
