@@ -104,7 +104,7 @@ Partial Public Class Form1
         changeSettings("tbStandardOutput", True)
     End Sub
 
-    Private Sub tbLevel0_DragEnter(sender As Object, e As DragEventArgs) Handles tbLevel0.DragEnter, tbLevelX.DragEnter
+    Private Sub LevelBoxes_DragEnter(sender As Object, e As DragEventArgs) Handles tbLevel0.DragEnter, tbLevelX.DragEnter
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then e.Effect = e.AllowedEffect Else e.Effect = DragDropEffects.None
     End Sub
 
@@ -112,7 +112,7 @@ Partial Public Class Form1
     ''' The first dropped folder becomes the box's text; changeSettings saves it and makes that
     ''' level the output, clearing the other.
     ''' </summary>
-    Private Sub tbLevel0_DragDrop(sender As Object, e As DragEventArgs) Handles tbLevel0.DragDrop, tbLevelX.DragDrop
+    Private Sub LevelBoxes_DragDrop(sender As Object, e As DragEventArgs) Handles tbLevel0.DragDrop, tbLevelX.DragDrop
         Dim draggedFiles() As String = e.Data.GetData(DataFormats.FileDrop)
         sender.Text = draggedFiles(0)
         changeSettings(sender.Name, True)

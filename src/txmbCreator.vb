@@ -310,7 +310,7 @@ Public Class txmbCreator
 
     End Sub
 
-    Private Sub ComboBox1_DropDownClosed(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
+    Private Sub ComboBox1_SetPresetNames(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
         ' Indexes 3 to 6 are the level entries and "custom" in the designer's item order. The
         ' checks below depend on that order.
         If ComboBox1.SelectedIndex = 3 Or ComboBox1.SelectedIndex = 4 Or ComboBox1.SelectedIndex = 5 Or ComboBox1.SelectedIndex = 6 Then
